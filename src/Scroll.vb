@@ -1,0 +1,140 @@
+Option Strict Off
+Option Explicit On
+	
+Module Scroll
+	'types
+	Public Structure SCROLLINFO
+		Dim cbSize As Integer
+		Dim fMask As Integer
+		Dim nMin As Integer
+		Dim nMax As Integer
+		Dim nPage As Integer
+		Dim nPos As Integer
+		Dim nTrackPos As Integer
+	End Structure
+	
+	Public Declare Function GetScrollInfo Lib "user32" (ByVal hWnd As IntPtr, ByVal fnBar As Integer, ByRef lpsi As SCROLLINFO) As Integer
+	
+	Friend Enum ScrollBarDirection
+        SB_HORZ = &H0
+		SB_VERT = &H1
+		SB_CTL = &H2
+		SB_BOTH = &H3
+	End Enum
+	
+	Friend Enum ScrollInfoMask
+		SIF_RANGE = &H1
+		SIF_PAGE = &H2
+		SIF_POS = &H4
+		SIF_DISABLENOSCROLL = &H8
+		SIF_TRACKPOS = &H10
+		SIF_ALL = (SIF_RANGE Or SIF_PAGE Or SIF_POS Or SIF_TRACKPOS)
+	End Enum
+	
+	
+	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
+	Friend Function GetScrollBarPos(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
+		
+		Dim result As Integer
+		Dim si As SCROLLINFO
+		
+		'def. value
+		GetScrollBarPos = -1
+		
+		'Init SCROLLINFO
+		si.cbSize = Len(si)
+		si.fMask = ScrollInfoMask.SIF_ALL
+		
+		'call API to get values
+        result = GetScrollInfo(hWnd, fnBar, si)
+
+		'return value
+		If result <> 0 Then GetScrollBarPos = si.nPos
+
+	End Function
+	
+	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
+	Friend Function GetScrollBarMin(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
+		
+		Dim result As Integer
+		Dim si As SCROLLINFO
+		
+		'def. value
+		GetScrollBarMin = -1
+		
+		'Init SCROLLINFO
+		si.cbSize = Len(si)
+		si.fMask = ScrollInfoMask.SIF_ALL
+		
+		'call API to get values
+        result = GetScrollInfo(hWnd, fnBar, si)
+
+		'return value
+		If result <> 0 Then GetScrollBarMin = si.nMin
+		
+	End Function
+	
+	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
+	Friend Function GetScrollBarMax(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
+		
+		Dim result As Integer
+		Dim si As SCROLLINFO
+		
+		'def. value
+		GetScrollBarMax = -1
+		
+		'Init SCROLLINFO
+		si.cbSize = Len(si)
+		si.fMask = ScrollInfoMask.SIF_ALL
+		
+		'call API to get values
+        result = GetScrollInfo(hWnd, fnBar, si)
+
+		'return value
+		If result <> 0 Then GetScrollBarMax = si.nMax
+		
+	End Function
+	
+	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
+	Friend Function GetScrollBarPage(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
+		
+		Dim result As Integer
+		Dim si As SCROLLINFO
+		
+		'def. value
+		GetScrollBarPage = -1
+		
+		'Init SCROLLINFO
+		si.cbSize = Len(si)
+		si.fMask = ScrollInfoMask.SIF_ALL
+		
+		'call API to get values
+        result = GetScrollInfo(hWnd, fnBar, si)
+
+		'return value
+		If result <> 0 Then GetScrollBarPage = si.nPage
+		
+	End Function
+	
+	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
+	Friend Function GetScrollBarTrackPos(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
+		
+		Dim result As Integer
+		Dim si As SCROLLINFO
+		
+		'def. value
+		GetScrollBarTrackPos = -1
+		
+		'Init SCROLLINFO
+		si.cbSize = Len(si)
+		si.fMask = ScrollInfoMask.SIF_ALL
+		
+		'call API to get values
+        result = GetScrollInfo(hWnd, fnBar, si)
+
+		'return value
+		If result <> 0 Then GetScrollBarTrackPos = si.nTrackPos
+		
+	End Function
+	
+End Module

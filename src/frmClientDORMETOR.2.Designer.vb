@@ -1,0 +1,57 @@
+Partial Class frmClientDORMETOR
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents OAplikaciToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents RectangleShape2 As Microsoft.VisualBasic.PowerPacks.RectangleShape
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents SouborToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_ZmenitHeslo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Odhlasitse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Ukoncit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HovorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_PrijmoutHovor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_OdmitnoutHovor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_OdchoziHovor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_PridrzetHovor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_ZpetKcekajicimuHovoru As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_PredatHovor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_OkamzitePredaniHovoru As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_Konference As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Stridani As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NastrojeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_Zobrazit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NápovědaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_PovolitZakazat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZáložkyVytáčeníToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StavovýŘádekToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem_ZobrazitTextNaZalozkach As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NápovědaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OAplikaciToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_AddVlastni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportovatKontaktyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PřesměrováníHovorůToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NerušitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HlasováSchránkaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OdeslatZprávuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZtlumitMicrofonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NastaveníToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents ToolStripMenuItem_Prihlasitse As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimerNET As System.Windows.Forms.Timer
+    Friend WithEvents TableLayoutPanel_Zakladni As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents UserDisplay As DalsaRio.UserDisplay
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TextBox_Filtr_TelefonniSeznam As System.Windows.Forms.TextBox
+    Friend WithEvents ComboBox_VyberSkupiny As System.Windows.Forms.ComboBox
+    Friend WithEvents TemplateListBox1 As DalsaRio.TemplateListBox
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Key0 As DalsaRio.MyButton
+    Friend WithEvents KeyHvezda As DalsaRio.MyButton
+End Class

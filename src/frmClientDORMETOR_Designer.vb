@@ -1,0 +1,4 @@
+Partial Class frmClientDORMETOR
+    Inherits System.Windows.Forms.Form
+
+End Class
