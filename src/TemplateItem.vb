@@ -11,6 +11,16 @@ Public Class TemplateItem : Inherits System.Windows.Forms.UserControl
 
     Public Event CustomDataInitialization(ByVal e As CustomDataInitializationEventArgs)
 
+    Public Class CustomDataInitializationEventArgs : Inherits EventArgs
+        Public ReadOnly ListItemIndex As Integer
+        Public ReadOnly DataItem As System.Data.DataRowView
+
+        Public Sub New(ByVal ListItemIndex As Integer, ByVal DataItem As System.Data.DataRowView)
+            Me.ListItemIndex = ListItemIndex
+            Me.DataItem = DataItem
+        End Sub
+    End Class
+
 #End Region
 
 #Region "Data Initialization"

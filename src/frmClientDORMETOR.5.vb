@@ -16,7 +16,7 @@ Partial Public Class frmClientDORMETOR
         ReceiveNETData = True
         Dim i As Integer
         Dim NovyPrikaz As String
-        NovyPrikaz = GetData()
+        NovyPrikaz = ClientSock.GetData()
         UdelejPrikaz = UdelejPrikaz & NovyPrikaz
         Do While Len(UdelejPrikaz) > 5 AndAlso InStr(UdelejPrikaz, vbTab & vbCr) <> 0
             Index = InStr(UdelejPrikaz, vbTab & vbCr) + 1

@@ -160,25 +160,25 @@ Partial Public Class frmClientDORMETOR
         frmEditAddContacts.Show()
         ' The index follows the Typ rule of the context menu: 1 for the item enabled by
         ' Pravo_VlastniSeznam, 0 for the one enabled by Pravo_CentralniSeznam.
-        frmEditAddContacts.MyTestInit_Wellcome_Text(1) = True
+        frmEditAddContacts.NewEnable(1) = True
     End Sub
 
     Private Sub ToolStripMenuItem_Centralni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_Centralni.Click
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
-        frmEditAddContacts.MyTestInit_Wellcome_Text(0) = True
+        frmEditAddContacts.NewEnable(0) = True
     End Sub
 
     Private Sub ToolStripMenuItem_AddVlastni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_AddVlastni.Click
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
-        frmEditAddContacts.MyTestInit_Wellcome_Text(1) = True
+        frmEditAddContacts.NewEnable(1) = True
     End Sub
 
     Private Sub ToolStripMenuItem_AddCentralni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_AddCentralni.Click
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
-        frmEditAddContacts.MyTestInit_Wellcome_Text(0) = True
+        frmEditAddContacts.NewEnable(0) = True
     End Sub
 
     Private Sub Timer_ISIS_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_ISIS.Tick
@@ -218,7 +218,7 @@ Partial Public Class frmClientDORMETOR
     Private Sub ToolStripMenuItem_HistoryVlastni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_HistoryVlastni.Click
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
-        frmEditAddContacts.MyTestInit_Wellcome_Text(1) = True
+        frmEditAddContacts.NewEnable(1) = True
         Dim DRV As System.Data.DataRowView = TemplateListBox2.SelectedItems.Item(0)
         ' Columns 5 and 6 are taken by position, so this depends on the column order of the
         ' history rows. Column 6 is the same value the copy item puts on the clipboard, and only
@@ -228,7 +228,7 @@ Partial Public Class frmClientDORMETOR
     Private Sub ToolStripMenuItem_HistoryCentral_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_HistoryCentral.Click
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
-        frmEditAddContacts.MyTestInit_Wellcome_Text(0) = True
+        frmEditAddContacts.NewEnable(0) = True
         Dim DRV As System.Data.DataRowView = TemplateListBox2.SelectedItems.Item(0)
         frmEditAddContacts.Napln_PolozkyNew(CStr(DRV.Row.ItemArray(5)), CStr(DRV.Row.ItemArray(6)))
     End Sub
