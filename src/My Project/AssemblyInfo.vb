@@ -10,3 +10,4 @@ Imports System.Runtime.InteropServices
 
 <Assembly: AssemblyVersion("1.0.0.0")>
 <Assembly: AssemblyFileVersion("1.0.0.0")>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("DalsaRio.Tests")>

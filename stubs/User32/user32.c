@@ -1,4 +1,4 @@
-/* Stand-in for the two hot-key functions of Windows' User32.dll, which Mono looks for as
+/* Stand-in for the functions of Windows' User32.dll that the program calls, which Mono looks for as
    libUser32.so next to the program. There is no system-wide hot key here: it keeps the
    registrations as Windows would, so a key taken by another id is refused and Unregister
    tells whether the id was registered; no key press ever reaches the program through it. */
@@ -28,4 +28,14 @@ int UnregisterHotKey(intptr_t hwnd, int id)
     for (i = 0; i < MAX_KEYS; i++)
         if (keys[i].used && keys[i].hwnd == hwnd && keys[i].id == id) { keys[i].used = 0; return 1; }
     return 0;
+}
+
+/* There is no native scroll bar behind a Mono control: the position reads as 0. */
+typedef struct { unsigned int cbSize, fMask; int nMin, nMax; unsigned int nPage; int nPos, nTrackPos; } SCROLLINFO;
+
+int GetScrollInfo(intptr_t hwnd, int bar, SCROLLINFO *si)
+{
+    si->nMin = si->nMax = si->nPos = si->nTrackPos = 0;
+    si->nPage = 0;
+    return 1;
 }
