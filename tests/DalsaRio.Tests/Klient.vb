@@ -66,9 +66,9 @@ Friend Module Klient
     Friend Sub Start(Optional ByVal Jmeno As String = "novak", Optional ByVal Heslo As String = "heslo1")
         StartServer()
         If Application.OpenForms.Count = 0 Then
-            ' The test run's own registry (tests.runsettings gives it its own home) starts empty.
+            ' The test run's own registry (its run settings give it a home of its own) starts empty.
             Dim Registr As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".mono")
-            If Registr.Contains("dalsario-tests") AndAlso IO.Directory.Exists(Registr) Then IO.Directory.Delete(Registr, True)
+            If Registr.Contains("test-home") AndAlso IO.Directory.Exists(Registr) Then IO.Directory.Delete(Registr, True)
             RegSet("IP", "127.0.0.1", "PBXServer")
             RegSet("Port", Port.ToString, "PBXServer")
             RegSet("Logon", Jmeno, "PBXServer")
