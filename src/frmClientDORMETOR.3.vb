@@ -15,6 +15,9 @@ Partial Public Class frmClientDORMETOR
     End Sub
 
     Private Sub frmClientDORMETOR_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        ' The timers live in components, which the form's Dispose leaves alone: stopped here, so a
+        ' closed window's TimerNET does not take the received data from the one reopened after it.
+        If Not (components Is Nothing) Then components.Dispose()
         frmStart.ExitAll = 1
     End Sub
 
