@@ -1,0 +1,34 @@
+Imports DalsaRio
+
+Public Class LanguageTests
+    ''' <summary>
+    ''' Chooses a language in Nástroje → Jazyk; frmStart closes the main window and opens a new
+    ''' one, which reads the stored choice; waits until it shows the given state text.
+    ''' </summary>
+    Private Sub Prepni(ByVal Volba As Func(Of frmLanguage, RadioButton), ByVal Stav As String)
+        Dim Stare As frmClientDORMETOR = Ui.Get(Function() Okno)
+        Ui.Modal(Sub() Stare.JazykToolStripMenuItem.PerformClick(),
+                 Sub(f)
+                     Volba(CType(f, frmLanguage)).Checked = True
+                     CType(f, frmLanguage).Button_OK.PerformClick()
+                 End Sub)
+        Ui.WaitFor(Function() Application.OpenForms.OfType(Of frmClientDORMETOR).Any(Function(o) o IsNot Stare AndAlso o.Visible) AndAlso
+                       Okno.ToolStripStatusTelefon.Text = Stav, 30, "the main window to come back logged in: " & Stav)
+    End Sub
+
+    <Fact>
+    Public Sub EnglishIsChosenRememberedAndCzechComesBack()
+        Klient.Start()
+        Try
+            Prepni(Function(d) d.radEn, "State: idle")
+            Ui.WaitFor(Function() Okno.TabControl1.TabPages("TabPage1").ToolTipText.StartsWith("Contact list:"), 10, "the contacts")
+            Ui.Run(Sub()
+                       Assert.Equal("&Tools", Okno.NastrojeToolStripMenuItem.Text)
+                       Assert.Equal("en-US", RegGet("Language", "", "Konstanty"))
+                   End Sub)
+        Finally
+            Prepni(Function(d) d.radCZ, "Stav: volno")
+        End Try
+        Ui.Run(Sub() Assert.Equal("&Nástroje", Okno.NastrojeToolStripMenuItem.Text))
+    End Sub
+End Class
