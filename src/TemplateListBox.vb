@@ -806,6 +806,8 @@ Public Class TemplateListBox
     ''' </summary>
     Private Sub PerformControlClick(ByVal Ctrl As Control)
         If GetControlVisible(SelectedIndex, Ctrl.Name) AndAlso GetControlEnabled(SelectedIndex, Ctrl.Name) Then
+            ' The shared template holds the row drawn last; the handlers read the selected row.
+            mTemplItem.BindingDataInitialization(CType(Items(SelectedIndex), DataRowView))
             Const Flags As BindingFlags = BindingFlags.Instance _
                                             Or BindingFlags.NonPublic _
                                             Or BindingFlags.Public
@@ -888,6 +890,8 @@ Public Class TemplateListBox
 
     Private Sub PerformControlDoubleClick(ByVal Ctrl As Control)
         If GetControlVisible(SelectedIndex, Ctrl.Name) AndAlso GetControlEnabled(SelectedIndex, Ctrl.Name) Then
+            ' The shared template holds the row drawn last; the handlers read the selected row.
+            mTemplItem.BindingDataInitialization(CType(Items(SelectedIndex), DataRowView))
             Const Flags As BindingFlags = BindingFlags.Instance _
                                             Or BindingFlags.NonPublic _
                                             Or BindingFlags.Public
@@ -1109,6 +1113,8 @@ Public Class TemplateListBox
         Dim flagIndex As Integer
         Dim Flag As Boolean = False
 
+        ' The base selects the row under the pointer first, as Windows does before OnMouseDown.
+        MyBase.OnMouseDown(e)
         If Items.Count > 0 Then
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
@@ -1209,8 +1215,6 @@ Public Class TemplateListBox
                 End If
             End If
         End If
-
-        MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overrides Sub OnMouseDoubleClick(ByVal e As System.Windows.Forms.MouseEventArgs)
