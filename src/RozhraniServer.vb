@@ -170,7 +170,7 @@ Module RozhraniServer
         Test_TeleNumber = ""
         If Len(Number) Then
             For i = 1 To Len(Number)
-                If IsNumeric(Mid(Number, i, 1)) Or Mid(Number, i, 1) = "#" Or Mid(Number, i, 1) = "*" Or Mid(Number, i, 1) = "%" Or Mid(Number, i, 1) = "?" Then DialNumber = DialNumber & Mid(Number, i, 1)
+                If Mid(Number, i, 1) Like "[0-9]" Or Mid(Number, i, 1) = "#" Or Mid(Number, i, 1) = "*" Or Mid(Number, i, 1) = "%" Or Mid(Number, i, 1) = "?" Then DialNumber = DialNumber & Mid(Number, i, 1)
                 If Mid(Number, i, 1) = "+" And PlusOK = False Then DialNumber = DialNumber & Mid(Number, i, 1) : PlusOK = True
             Next i
 
