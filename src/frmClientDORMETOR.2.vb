@@ -35,7 +35,8 @@ Partial Public Class frmClientDORMETOR
                     objjx = ""
                     objj = Nothing
 
-                    iData = Clipboard.GetDataObject
+                    ' An empty clipboard gives Nothing under Mono, an empty data object on Windows.
+                    iData = If(Clipboard.GetDataObject, New DataObject)
 
                     ' Only the first format of the earlier clipboard content is kept, so other
                     ' formats it held are lost if it is restored.

@@ -40,6 +40,12 @@ Public Class HotKeyTests
                                Clipboard.SetText("202")
                                Stisk(100)
                            End Sub)
+                ' With nothing on the clipboard it dials nothing.
+                Ui.Run(Sub()
+                           Clipboard.Clear()
+                           Stisk(100)
+                       End Sub)
+                Assert.Equal("Stav: volno", Stav())
             Finally
                 Zavesit(Eva)
                 Nastav("", Keys.Delete, Keys.Delete, False)
