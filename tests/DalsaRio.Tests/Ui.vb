@@ -23,6 +23,11 @@ Friend Module Ui
     ''' <summary>Runs a step on the program's thread; its exception fails the test.</summary>
     Friend Sub Run(ByVal Krok As Action)
         Dim Chyba As Exception = Nothing
+        ' A step runs in the culture of the test thread that hands it over; the program's thread
+        ' runs in the language the program set from its settings.
+        Dim Jazyk As New Globalization.CultureInfo(RegGet("Language", "cs-CZ", "Konstanty"))
+        Thread.CurrentThread.CurrentCulture = Jazyk
+        Thread.CurrentThread.CurrentUICulture = Jazyk
         Application.OpenForms(0).Invoke(Sub()
                                             Try
                                                 Krok()
