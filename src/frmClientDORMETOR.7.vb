@@ -110,9 +110,9 @@ Partial Public Class frmClientDORMETOR
                     For j = 0 To dr.Count - 1
 
                         ' Typ 0 rows need Pravo_CentralniSeznam and Typ 1 rows need
-                        ' Pravo_VlastniSeznam. A row lacking the right is skipped silently, and
-                        ' any other Typ shows an error once per such row.
-                        If Val(dr(j).Item("Typ")) = 0 Or Val(dr(j).Item("Typ")) = 1 Then
+                        ' Pravo_VlastniSeznam. A row lacking the right, or of any other Typ,
+                        ' shows an error once per such row.
+                        If (Pravo_CentralniSeznam AndAlso Val(dr(j).Item("Typ")) = 0) Or (Pravo_VlastniSeznam AndAlso Val(dr(j).Item("Typ")) = 1) Then
                             If Pravo_CentralniSeznam = True AndAlso Val(dr(j).Item("Typ")) = 0 Then
                                 dr(j).Delete()
                                 ' Delete raises RowDeleting, which sends SED1; AcceptChanges then
