@@ -176,8 +176,8 @@ Public Class frmEditAddContacts
         ' similar contacts can be added in a row.
         If NewEnable Then
             Dim New_contact As DataRow = frmClientDORMETOR.dt_Contacts.NewRow
-            ' The new index is the row count before the add, for example 5 rows give Index 5.
-            New_contact.Item("Index") = frmClientDORMETOR.dt_Contacts.Rows.Count
+            ' The new index follows the highest one; the row count would repeat a deleted row's index.
+            New_contact.Item("Index") = Val(frmClientDORMETOR.dt_Contacts.Compute("Max(Index)", "").ToString) + 1
             New_contact.Item("Typ") = My_Typ_Seznamu
             New_contact.Item("Skupina") = MyTextBoxEdit_Organizace.MyHodnotaText
             New_contact.Item("NamePhone") = MyTextBox_Prijmeni.MyHodnotaText
@@ -221,7 +221,7 @@ Public Class frmEditAddContacts
 
             Dim New_contact As DataRow = frmClientDORMETOR.dt_Contacts.NewRow
 
-            New_contact.Item("Index") = frmClientDORMETOR.dt_Contacts.Rows.Count
+            New_contact.Item("Index") = Val(frmClientDORMETOR.dt_Contacts.Compute("Max(Index)", "").ToString) + 1
             New_contact.Item("Typ") = My_Typ_Seznamu
             New_contact.Item("Skupina") = MyTextBoxEdit_Organizace.MyHodnotaText
             New_contact.Item("NamePhone") = MyTextBox_Prijmeni.MyHodnotaText

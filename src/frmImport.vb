@@ -96,9 +96,8 @@ Public Class frmImport
                                 CelkemVy += 1
                                 Dim newDR As DataRow
                                 newDR = frmClientDORMETOR.dt_Contacts.NewRow
-                                ' The new Index is the row count before the add, so it continues
-                                ' numbering from the current table size.
-                                newDR("Index") = frmClientDORMETOR.dt_Contacts.Rows.Count
+                                ' The new Index follows the highest one, as no other row may share it.
+                                newDR("Index") = Val(frmClientDORMETOR.dt_Contacts.Compute("Max(Index)", "").ToString) + 1
                                 newDR("Typ") = Typ
                                 newDR("Skupina") = ZbavseUvozovek(Data(0))
                                 newDR("NamePhone") = ZbavseUvozovek(Data(1))
@@ -314,7 +313,7 @@ Public Class frmImport
                         CelkemVy += 1
                         Dim newDR As DataRow
                         newDR = frmClientDORMETOR.dt_Contacts.NewRow
-                        newDR("Index") = frmClientDORMETOR.dt_Contacts.Rows.Count
+                        newDR("Index") = Val(frmClientDORMETOR.dt_Contacts.Compute("Max(Index)", "").ToString) + 1
                         ' IIf returns Object; the column receives the string "1" or "0", the same
                         ' values Import_Outlook writes.
                         newDR("Typ") = IIf(OptSez1.Checked, "1", "0")

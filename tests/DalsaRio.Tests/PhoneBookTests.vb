@@ -101,6 +101,23 @@ Public Class PhoneBookTests
         Return Okno.dt_Contacts.Select("NamePhone = '" & Jmeno & "'").FirstOrDefault
     End Function
 
+    ''' <summary>Waits until the stand-in has confirmed these new contacts (SEW2 gives their server index).</summary>
+    Private Shared Sub CekejSEW2(ParamArray Jmena() As String)
+        Ui.WaitFor(Function() Jmena.All(Function(j) Kontakt(j) IsNot Nothing AndAlso Kontakt(j)("IndexAppl").ToString <> ""), 10, "SEW2 of " & String.Join(", ", Jmena))
+    End Sub
+
+    ''' <summary>Selects the contacts and deletes them from the context menu, answering yes; returns the messages.</summary>
+    Private Shared Function Smaz(ParamArray Jmena() As String) As String
+        Return Ui.Modal(Sub()
+                            Okno.TabControl1.SelectedTab = Okno.TabPage1
+                            Okno.TemplateListBox1.ClearSelected()
+                            For Each j In Jmena
+                                Okno.TemplateListBox1.SetSelected(Radek(Okno.TemplateListBox1, "NamePhone", j), True)
+                            Next
+                            Okno.DeleteToolStripMenuItem.PerformClick()
+                        End Sub, Sub(f) f.DialogResult = DialogResult.Yes)
+    End Function
+
     <Fact>
     Public Sub ContactsAddedToBothBooksAndEditedReachTheServerAndAreDeleted()
         Knihy()
@@ -116,7 +133,7 @@ Public Class PhoneBookTests
                    Pis(Editor.MyTextBox_Prijmeni, "Zkouška Centrální 2")
                    Editor.Button_EditUlozit.PerformClick()
                End Sub)
-        Ui.WaitFor(Function() {"Zkouška Vlastní", "Zkouška Centrální 1", "Zkouška Centrální 2"}.All(Function(j) Kontakt(j) IsNot Nothing AndAlso Kontakt(j)("IndexAppl").ToString <> ""), 10, "SEW2 of the new contacts")
+        CekejSEW2("Zkouška Vlastní", "Zkouška Centrální 1", "Zkouška Centrální 2")
         ' Edited from its item's edit icon: Upravit, a new number, Ulozit.
         Ui.Run(Sub()
                    Klikni(Okno.TemplateListBox1, Radek(Okno.TemplateListBox1, "NamePhone", "Zkouška Vlastní"), "PB_Detail")
@@ -129,60 +146,73 @@ Public Class PhoneBookTests
         Klient.Prihlas("novak", "heslo1")
         Knihy()
         Ui.WaitFor(Function() Kontakt("Zkouška Centrální 2") IsNot Nothing, 10, "the new contacts")
-        Ui.Run(Sub()
-                   Dim v = Kontakt("Zkouška Vlastní")
-                   Assert.Equal("1|Testy|0601000009|0777000001|E-mail=vlastni@test.cz", String.Join("|", v("Typ"), v("Skupina"), v("TelephoneNumber"), v("Mobile"), v("Other")))
-                   Assert.Equal("0|0601000002", Kontakt("Zkouška Centrální 1")("Typ").ToString & "|" & Kontakt("Zkouška Centrální 1")("TelephoneNumber").ToString)
-                   Assert.Equal("0|0601000002", Kontakt("Zkouška Centrální 2")("Typ").ToString & "|" & Kontakt("Zkouška Centrální 2")("TelephoneNumber").ToString)
-               End Sub)
-        ' Deleted together, after the question.
-        Dim Otazka = Ui.Modal(Sub()
-                                  Okno.TemplateListBox1.ClearSelected()
-                                  For Each j In {"Zkouška Vlastní", "Zkouška Centrální 1", "Zkouška Centrální 2"}
-                                      Okno.TemplateListBox1.SetSelected(Radek(Okno.TemplateListBox1, "NamePhone", j), True)
-                                  Next
-                                  Okno.DeleteToolStripMenuItem.PerformClick()
-                              End Sub, Sub(f) f.DialogResult = DialogResult.Yes)
-        Assert.Contains("Smazání 3 položek", Otazka)
+        Assert.Equal({"1|Testy|0601000009|0777000001|E-mail=vlastni@test.cz", "0|Testy|0601000002||", "0|Testy|0601000002||"},
+                     Ui.Get(Function() {"Zkouška Vlastní", "Zkouška Centrální 1", "Zkouška Centrální 2"}.Select(Function(j) String.Join("|", Kontakt(j)("Typ"), Kontakt(j)("Skupina"), Kontakt(j)("TelephoneNumber"), Kontakt(j)("Mobile"), Kontakt(j)("Other"))).ToArray))
+        Assert.Contains("Smazání 3 položek", Smaz("Zkouška Vlastní", "Zkouška Centrální 1", "Zkouška Centrální 2"))
         Klient.Prihlas("novak", "heslo1")
         Knihy()
         Assert.Empty(Ui.Get(Function() Okno.dt_Contacts.Select("NamePhone LIKE 'Zkouška*'")))
     End Sub
 
     <Fact>
-    Public Sub DeleteWithoutTheRightIsRefusedAndTheWholeOwnBookGoes()
+    Public Sub DeleteWithoutTheRightIsRefusedAContactAddedAfterADeleteStandsAloneAndTheWholeOwnBookGoes()
         Knihy("svoboda", "heslo2")
-        Dim Vlastni = Ui.Get(Function() Okno.dt_Contacts.Select("Typ = 1").Select(Function(r) String.Join(vbTab, "", "0", "1", r("Skupina"), r("NamePhone"), r("TelephoneNumber"), r("Mobile"), r("HomePhone"), r("Other"))).ToList)
+        ' Her own book as SEE1 lines, to put it back at the end.
+        Dim Vlastni = Ui.Get(Function() Okno.dt_Contacts.Select("Typ = 1").Select(Function(r) String.Join(vbTab, "SEE1", "0", "1", r("Skupina"), r("NamePhone"), r("TelephoneNumber"), r("Mobile"), r("HomePhone"), r("Other"))).ToList)
+        Dim Pridej = Sub(Jmeno As String)
+                         Ui.Run(Sub()
+                                    Okno.ToolStripMenuItem_AddVlastni.PerformClick()
+                                    Vypln(Jmeno, "Testy", "0601000003", "")
+                                    Editor.Button_EditUlozit.PerformClick()
+                                End Sub)
+                         CekejSEW2(Jmeno)
+                     End Sub
         Try
-            Ui.Run(Sub()
-                       Okno.ToolStripMenuItem_AddVlastni.PerformClick()
-                       Vypln("Zkouška Svobodová", "Testy", "0601000003", "")
-                       Editor.Button_EditUlozit.PerformClick()
-                   End Sub)
-            Ui.WaitFor(Function() Kontakt("Zkouška Svobodová") IsNot Nothing AndAlso Kontakt("Zkouška Svobodová")("IndexAppl").ToString <> "", 10, "SEW2")
+            Pridej("Zkouška 1")
+            Pridej("Zkouška 2")
             ' Her own contact goes; the central one (no right to it) stays, with a message.
-            Dim Hlasky = Ui.Modal(Sub()
-                                      Okno.TemplateListBox1.ClearSelected()
-                                      Okno.TemplateListBox1.SetSelected(Radek(Okno.TemplateListBox1, "NamePhone", "Zkouška Svobodová"), True)
-                                      Okno.TemplateListBox1.SetSelected(Radek(Okno.TemplateListBox1, "NamePhone", "Recepce"), True)
-                                      Okno.DeleteToolStripMenuItem.PerformClick()
-                                  End Sub, Sub(f) f.DialogResult = DialogResult.Yes)
-            Assert.Contains("Tuto položku nelze smazat.", Hlasky)
-            Assert.Null(Ui.Get(Function() Kontakt("Zkouška Svobodová")))
+            Assert.Contains("Tuto položku nelze smazat.", Smaz("Zkouška 1", "Recepce"))
+            Assert.Null(Ui.Get(Function() Kontakt("Zkouška 1")))
             Assert.NotNull(Ui.Get(Function() Kontakt("Recepce")))
+            ' A contact added now has an index no other row has: confirmed, and deleted alone.
+            Pridej("Zkouška 3")
+            Smaz("Zkouška 3")
+            Assert.NotNull(Ui.Get(Function() Kontakt("Zkouška 2")))
             ' The whole own book.
-            Hlasky = Ui.Modal(Sub() Okno.ToolStripMenuItem_SmazatVlastniSeznam.PerformClick())
-            Assert.Contains("Smazání " & Vlastni.Count & " položek z vlastního seznamu proběhlo.", Hlasky)
+            Assert.Contains("Smazání " & Vlastni.Count + 1 & " položek z vlastního seznamu proběhlo.", Ui.Modal(Sub() Okno.ToolStripMenuItem_SmazatVlastniSeznam.PerformClick()))
             Klient.Prihlas("svoboda", "heslo2")
             Knihy("svoboda", "heslo2")
             Assert.Empty(Ui.Get(Function() Okno.dt_Contacts.Select("Typ = 1")))
-            Assert.NotNull(Ui.Get(Function() Kontakt("Recepce")))
         Finally
-            Using Eva As New Telefon("svoboda", "heslo2")
-                For Each k In Vlastni
-                    If Ui.Get(Function() Okno.dt_Contacts.Select("Typ = 1").Length) = 0 Then Eva.Posli("SEE1" & k)
-                Next
-            End Using
+            If Ui.Get(Function() Okno.dt_Contacts.Select("Typ = 1").Length) = 0 Then
+                Using Eva As New Telefon("svoboda", "heslo2")
+                    Vlastni.ForEach(Sub(k) Eva.Posli(k))
+                    Eva.Posli("TESS")
+                    Eva.Cekej("TESC")
+                End Using
+            End If
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub HistoryEntryAddedToTheOwnBookKeepsItsNumber()
+        Knihy()
+        Ui.WaitFor(Function() Okno.TemplateListBox2.Items.Count > 0, 10, "the history")
+        Dim Cislo As String = ""
+        Ui.Run(Sub()
+                   Okno.TabControl1.SelectedTab = Okno.TabPage3
+                   Klikni(Okno.TemplateListBox2, 0, "TB_Datum")
+                   Cislo = CType(Okno.TemplateListBox2.SelectedItem, DataRowView)("TelephoneNumber").ToString
+                   Okno.ToolStripMenuItem_HistoryVlastni.PerformClick()
+                   Assert.Equal(Cislo, Editor.MyTextBoxEdit_TelefonniCislo.MyHodnotaText)
+                   Pis(Editor.MyTextBox_Prijmeni, "Zkouška z historie")
+                   Pis(Editor.MyTextBoxEdit_Organizace, "Testy")
+                   Editor.Button_EditUlozit.PerformClick()
+               End Sub)
+        Klient.Prihlas("novak", "heslo1")
+        Knihy()
+        Ui.WaitFor(Function() Kontakt("Zkouška z historie") IsNot Nothing, 10, "the contact from the history")
+        Assert.Equal("1|" & Cislo, Ui.Get(Function() Kontakt("Zkouška z historie")("Typ").ToString & "|" & Kontakt("Zkouška z historie")("TelephoneNumber").ToString))
+        Smaz("Zkouška z historie")
     End Sub
 End Class
