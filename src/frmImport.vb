@@ -93,7 +93,6 @@ Public Class frmImport
                             If myDR.Count Then
                                 CelkemExp += 1
                             Else
-                                CelkemVy += 1
                                 Dim newDR As DataRow
                                 newDR = frmClientDORMETOR.dt_Contacts.NewRow
                                 ' The new Index follows the highest one, as no other row may share it.
@@ -126,6 +125,8 @@ Public Class frmImport
                                 newDR("OtherSearch") = OtherSearch
 
                                 frmClientDORMETOR.dt_Contacts.Rows.Add(newDR)
+                                ' Counted once added, so a row that fails above counts as an error only.
+                                CelkemVy += 1
                             End If
                         Else
                             CelkemErr += 1

@@ -16,6 +16,7 @@ Public Class PhoneBookTests
     <Fact>
     Public Sub BooksArriveFilteredByGroupTextAndTypeSortedAndShowExtensionState()
         Knihy()
+        Dim Recepce = Ui.Get(Function() Okno.dt_Contacts.Select("NamePhone = 'Recepce'")(0)("IndexAppl").ToString)
         Try
             Ui.Run(Sub()
                        Okno.TabControl1.SelectedTab = Okno.TabPage1
@@ -61,7 +62,13 @@ Public Class PhoneBookTests
                        Assert.Equal("31", Pole("Status")(0))
                        Okno.ToolStripMenuItemSestupneVzestupne.PerformClick()
                    End Sub)
+            ' One contact line (SEI2) changes a contact; one of another extension's own book is left out.
+            Klient.Ustredna("201 SEI2 1|202|Cizí kontakt|Firma|299||||9999")
+            Klient.Ustredna("201 SEI2 0||Recepce hlavní|Firma|200||||" & Recepce)
+            Ui.WaitFor(Function() Okno.dt_Contacts.Select("NamePhone = 'Recepce hlavní'").Length = 1, 10, "SEI2")
+            Assert.Null(Ui.Get(Function() Okno.dt_Contacts.Select("NamePhone = 'Cizí kontakt'").FirstOrDefault))
         Finally
+            Klient.Ustredna("201 SEI2 0||Recepce|Firma|200||||" & Recepce)
             Klient.Ustredna("201 POS2 202|0")
             Ui.Run(Sub()
                        RegSet("HledejOdKontakty", "0", "Konstanty")
@@ -155,8 +162,14 @@ Public Class PhoneBookTests
     End Sub
 
     <Fact>
-    Public Sub DeleteWithoutTheRightIsRefusedAContactAddedAfterADeleteStandsAloneAndTheWholeOwnBookGoes()
+    Public Sub WithoutTheCentralRightDeleteAndImportAreRefusedAndTheWholeOwnBookGoes()
         Knihy("svoboda", "heslo2")
+        ' Neither import into the central book gets as far as the file dialog.
+        Dim Odmitnuti = Soubor(Function() Import.CmdOutlook, "", 1, False, False) & Soubor(Function() Import.Import, "", 1, False, False)
+        Assert.Contains("Do zvoleného seznamu nemáte právo zapisovat.", Odmitnuti)
+        Assert.Contains("Nemáte oprávnění k importu do zvoleného seznamu.", Odmitnuti)
+        Assert.DoesNotContain("Import dat (", Odmitnuti)
+        Ui.Run(Sub() Import.Close())
         ' Her own book as SEE1 lines, to put it back at the end.
         Dim Vlastni = Ui.Get(Function() Okno.dt_Contacts.Select("Typ = 1").Select(Function(r) String.Join(vbTab, "SEE1", "0", "1", r("Skupina"), r("NamePhone"), r("TelephoneNumber"), r("Mobile"), r("HomePhone"), r("Other"))).ToList)
         Dim Pridej = Sub(Jmeno As String)
@@ -214,5 +227,76 @@ Public Class PhoneBookTests
         Ui.WaitFor(Function() Kontakt("Zkouška z historie") IsNot Nothing, 10, "the contact from the history")
         Assert.Equal("1|" & Cislo, Ui.Get(Function() Kontakt("Zkouška z historie")("Typ").ToString & "|" & Kontakt("Zkouška z historie")("TelephoneNumber").ToString))
         Smaz("Zkouška z historie")
+    End Sub
+
+    Private Shared ReadOnly Property Import As frmImport
+        Get
+            Return DalsaRio.My.MyProject.Forms.frmImport
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens Nastroje > import and export, chooses the separator, quotes and book (0 own, 1 central,
+    ''' 2 history), presses the button and gives the file dialog the file; returns the messages.
+    ''' </summary>
+    Private Shared Function Soubor(ByVal Tlacitko As Func(Of Button), ByVal Cesta As String, ByVal Kniha As Integer, ByVal Strednik As Boolean, ByVal Uvozovky As Boolean) As String
+        Return Ui.Modal(Sub()
+                            Okno.ImportovatKontaktyToolStripMenuItem.PerformClick()
+                            For Each Volba In {If(Strednik, Import.OptOdd2, Import.OptOdd1), {Import.OptSez1, Import.OptSez2, Import.OptSez3}(Kniha)}
+                                Volba.Checked = True
+                            Next
+                            Import.ChkUvoz.Checked = Uvozovky
+                            Tlacitko().PerformClick()
+                        End Sub,
+                        Sub(f)
+                            If f.GetType.Name <> "DialogForm" Then f.Close() : Return
+                            f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Cesta
+                            CType(f.AcceptButton, Button).PerformClick()
+                        End Sub)
+    End Function
+
+    <Fact>
+    Public Sub ImportedFilesReachTheBooksAndExportsWriteTheBooksAndTheHistory()
+        Knihy()
+        Dim Adresar = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)).FullName
+        Try
+            ' A CSV export with a header row of field names, commas and quotes, into the own book: a
+            ' quoted comma, a contact already there, and a row with a field too many.
+            Dim Csv = IO.Path.Combine(Adresar, "kontakty.csv")
+            IO.File.WriteAllLines(Csv, {"""Skupina"",""Jméno"",""Telefon"",""Mobil"",""Domů"",""E-mail""",
+                                        """Import"",""Importovaný, Jan"",""0602000001"","""","""",""jan@test.cz""",
+                                        "Import,Chybný,0602000009,,,,navíc",
+                                        """Osobní"",""MUDr. Hájek"",""0224333444"","""","""",""""",
+                                        """Import"",""Importovaná Eva"",""0602000002"",""0777000002"","""","""""}, Text.Encoding.Default)
+            Dim Hlasky = Soubor(Function() Import.CmdOutlook, Csv, 0, False, True)
+            Assert.Contains("Chybný,0602000009", Hlasky)
+            Assert.Contains("Zpracováno řádků: 4 " & vbCrLf & "Nově přidáno: 2 " & vbCrLf & "Již v seznamu: 1 " & vbCrLf & "Chybných řádků: 1", Hlasky)
+            ' A DSW file (fixed columns, no header), semicolons, into the central book: a short row and one without a name.
+            Dim Dsw = IO.Path.Combine(Adresar, "kontakty.dsw")
+            Dim Radek = Function(Jmeno As String) String.Join(";", Enumerable.Range(0, 41).Select(Function(i) If(i = 5, "Import", If(i = 6, Jmeno, If(i = 18, "0602000003", If(i = 40, "z DSW", ""))))))
+            IO.File.WriteAllLines(Dsw, {Radek("Importovaný DSW"), "Import;krátký;řádek", Radek("")}, Text.Encoding.Default)
+            Assert.Contains("Zpracováno řádků: 3 " & vbCrLf & "Nově přidáno: 1 " & vbCrLf & "Již v seznamu: 0 " & vbCrLf & "Chybných řádků: 2", Soubor(Function() Import.Import, Dsw, 1, True, False))
+            CekejSEW2("Importovaný, Jan", "Importovaná Eva", "Importovaný DSW")
+            ' Exports: the own book with commas and quotes, the central one with semicolons, the history.
+            Dim Pocty = Ui.Get(Function() {Okno.dt_Contacts.Select("Typ = 1").Length, Okno.dt_Contacts.Select("Typ = 0").Length, Okno.dt_History.Rows.Count})
+            For Each k In {0, 1, 2}
+                Dim Cesta = IO.Path.Combine(Adresar, "export" & k & ".csv")
+                Assert.Contains("Bylo exportováno " & Pocty(k) & " záznamů.", Soubor(Function() Import.Export, Cesta, k, k = 1, k = 0))
+                Dim Radky = IO.File.ReadAllLines(Cesta, Text.Encoding.Default)
+                Assert.Equal(Pocty(k) + 1, Radky.Length)
+                Assert.StartsWith({"""Group"",""NamePhone"",""TelephoneNumber"",""Mobile"",""HomePhone"",", "Group;NamePhone;TelephoneNumber;Mobile;HomePhone;", "Type,Start_Time,Long,NamePhone,TelephoneNumber,"}(k), Radky(0))
+                Assert.Contains({"""Import"",""Importovaný, Jan"",""0602000001"","""","""",", "Import;Importovaný DSW;0602000003;;;", ""}(k), String.Join(vbLf, Radky))
+            Next
+            Assert.Contains("""jan@test.cz""", IO.File.ReadAllText(IO.Path.Combine(Adresar, "export0.csv"), Text.Encoding.Default))
+            ' The stand-in has them after a new log-in.
+            Klient.Prihlas("novak", "heslo1")
+            Knihy()
+            Assert.Equal({"1|0602000001|E-mail=jan@test.cz", "1|0602000002|", "0|0602000003|Poznámka=z DSW"},
+                         Ui.Get(Function() {"Importovaný, Jan", "Importovaná Eva", "Importovaný DSW"}.Select(Function(j) String.Join("|", Kontakt(j)("Typ"), Kontakt(j)("TelephoneNumber"), Kontakt(j)("Other"))).ToArray))
+        Finally
+            IO.Directory.Delete(Adresar, True)
+            Knihy()
+            Smaz(Ui.Get(Function() Okno.dt_Contacts.Select("Skupina = 'Import'").Select(Function(r) r("NamePhone").ToString).ToArray))
+        End Try
     End Sub
 End Class
