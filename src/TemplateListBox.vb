@@ -1161,7 +1161,9 @@ Public Class TemplateListBox
                 End If
             ElseIf e.Button = System.Windows.Forms.MouseButtons.Right Then
                 Dim Rect2 As Rectangle
-                Rect2 = GetItemRectangle(Me.SelectedIndex)
+                ' With no row selected (Mono drops the selection when the bound list changes) Rect2
+                ' stays empty, so only the entries that need no row are shown.
+                If Me.SelectedIndex >= 0 Then Rect2 = GetItemRectangle(Me.SelectedIndex)
                 Dim flagIndex2 As Integer
                 flagIndex2 = Scroll.GetScrollBarPos(Me.Handle, 0)
 

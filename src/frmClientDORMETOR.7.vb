@@ -137,6 +137,8 @@ Partial Public Class frmClientDORMETOR
         Dim DV2 As System.Data.DataRowView = TemplateListBox1.SelectedItem
         Dim dr() As System.Data.DataRow
         Dim i As Integer
+        ' With no row selected the items keep the state set when the menu was shown.
+        If DV2 Is Nothing Then Exit Sub
         dr = dt_Contacts.Select("Index = '" & DV2.Row.Item("Index").ToString & "'")
         ' The menu items are updated only when exactly one row has this Index; otherwise they keep
         ' the state from the previous opening.

@@ -113,6 +113,12 @@ Public Class PhoneBookTests
         Ui.WaitFor(Function() Jmena.All(Function(j) Kontakt(j) IsNot Nothing AndAlso Kontakt(j)("IndexAppl").ToString <> ""), 10, "SEW2 of " & String.Join(", ", Jmena))
     End Sub
 
+    ''' <summary>Right-clicks a row of a template list, which opens the list's context menu.</summary>
+    Private Shared Sub Menu(ByVal Seznam As TemplateListBox, ByVal Index As Integer)
+        Dim r = Seznam.GetItemRectangle(Index)
+        Vyvolej(Seznam, "OnMouseDown", New MouseEventArgs(MouseButtons.Right, 1, r.X + 5, r.Y + 5, 0))
+    End Sub
+
     ''' <summary>Selects the contacts and deletes them from the context menu, answering yes; returns the messages.</summary>
     Private Shared Function Smaz(ParamArray Jmena() As String) As String
         Return Ui.Modal(Sub()
@@ -121,6 +127,7 @@ Public Class PhoneBookTests
                             For Each j In Jmena
                                 Okno.TemplateListBox1.SetSelected(Radek(Okno.TemplateListBox1, "NamePhone", j), True)
                             Next
+                            Menu(Okno.TemplateListBox1, Okno.TemplateListBox1.SelectedIndex)
                             Okno.DeleteToolStripMenuItem.PerformClick()
                         End Sub, Sub(f) f.DialogResult = DialogResult.Yes)
     End Function
@@ -133,7 +140,10 @@ Public Class PhoneBookTests
                    Okno.ToolStripMenuItem_AddVlastni.PerformClick()
                    Vypln("Zkouška Vlastní", "Testy", "0601000001", "0777000001", "E-mail=vlastni@test.cz")
                    Editor.Button_EditUlozit.PerformClick()
-                   ' The central book from the list's context menu: two contacts, the first with Pridat.
+                   ' The central book from the list's context menu, with no row selected (as after the
+                   ' start): two contacts, the first with Pridat.
+                   Okno.TemplateListBox1.ClearSelected()
+                   Menu(Okno.TemplateListBox1, 0)
                    Okno.ToolStripMenuItem_Centralni.PerformClick()
                    Vypln("Zkouška Centrální 1", "Testy", "0601000002", "")
                    Editor.Button_Zpet.PerformClick()
@@ -181,16 +191,17 @@ Public Class PhoneBookTests
                          CekejSEW2(Jmeno)
                      End Sub
         Try
-            Pridej("Zkouška 1")
-            Pridej("Zkouška 2")
-            ' Her own contact goes; the central one (no right to it) stays, with a message.
-            Assert.Contains("Tuto položku nelze smazat.", Smaz("Zkouška 1", "Recepce"))
-            Assert.Null(Ui.Get(Function() Kontakt("Zkouška 1")))
+            Pridej("Adam Zkouška 1")
+            Pridej("Adam Zkouška 2")
+            ' Her own contact (first in the list, where the menu opens) goes; the central one (no
+            ' right to it) stays, with a message.
+            Assert.Contains("Tuto položku nelze smazat.", Smaz("Adam Zkouška 1", "Recepce"))
+            Assert.Null(Ui.Get(Function() Kontakt("Adam Zkouška 1")))
             Assert.NotNull(Ui.Get(Function() Kontakt("Recepce")))
             ' A contact added now has an index no other row has: confirmed, and deleted alone.
-            Pridej("Zkouška 3")
-            Smaz("Zkouška 3")
-            Assert.NotNull(Ui.Get(Function() Kontakt("Zkouška 2")))
+            Pridej("Adam Zkouška 3")
+            Smaz("Adam Zkouška 3")
+            Assert.NotNull(Ui.Get(Function() Kontakt("Adam Zkouška 2")))
             ' The whole own book.
             Assert.Contains("Smazání " & Vlastni.Count + 1 & " položek z vlastního seznamu proběhlo.", Ui.Modal(Sub() Okno.ToolStripMenuItem_SmazatVlastniSeznam.PerformClick()))
             Klient.Prihlas("svoboda", "heslo2")
@@ -216,6 +227,7 @@ Public Class PhoneBookTests
                    Okno.TabControl1.SelectedTab = Okno.TabPage3
                    Klikni(Okno.TemplateListBox2, 0, "TB_Datum")
                    Cislo = CType(Okno.TemplateListBox2.SelectedItem, DataRowView)("TelephoneNumber").ToString
+                   Menu(Okno.TemplateListBox2, 0)
                    Okno.ToolStripMenuItem_HistoryVlastni.PerformClick()
                    Assert.Equal(Cislo, Editor.MyTextBoxEdit_TelefonniCislo.MyHodnotaText)
                    Pis(Editor.MyTextBox_Prijmeni, "Zkouška z historie")
@@ -298,5 +310,52 @@ Public Class PhoneBookTests
             Knihy()
             Smaz(Ui.Get(Function() Okno.dt_Contacts.Select("Skupina = 'Import'").Select(Function(r) r("NamePhone").ToString).ToArray))
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub NumberPickedFromTheBooksIsDialledAsTheHeldCallsNewParty()
+        Knihy()
+        CekejStav(3)
+        Using Eva As New Telefon("svoboda", "heslo2")
+            Try
+                Ui.Run(Sub()
+                           Okno.TabControl1.SelectedTab = Okno.TabPage2
+                           Okno.TextBoxDial.Text = "202"
+                           Okno.MyButton_Zeleny.PerformClick()
+                       End Sub)
+                Eva.Cekej("DISC")
+                Eva.Posli("ANSS")
+                CekejStav(2)
+                Dim Pred = Ui.Get(Function() Okno.dt_History.Rows.Count)
+                ' Hovor > Pridrzet: the picker filtered by text and group, a contact's telephone icon, OK.
+                Dim Nabidka As String() = Nothing, Vybrano As String = ""
+                Ui.Modal(Sub() Okno.ToolStripMenuItem_PridrzetHovor.PerformClick(),
+                         Sub(f)
+                             Dim Seznam = CType(f, frmSeznamV)
+                             Seznam.TextBox_Filtr_TelefonniSeznam.Text = "0"
+                             Seznam.ComboBox_VyberSkupiny.SelectedItem = "Dodavatelé"
+                             Nabidka = Seznam.DataC.Cast(Of DataRowView).Select(Function(r) r("NamePhone").ToString).OrderBy(Function(j) j).ToArray
+                             Klikni(Seznam.TemplateListBox1, Radek(Seznam.TemplateListBox1, "NamePhone", "Autoservis Kovář"), "PB_TelephoneNumber")
+                             Vybrano = Seznam.TextBox1.Text
+                             Seznam.Button1.PerformClick()
+                         End Sub)
+                Assert.Equal({"Autoservis Kovář", "Tiskárna Merkur"}, Nabidka)
+                Assert.Equal("0241555666", Vybrano)
+                ' Eva waits on hold while the number rings back, then talks.
+                Ui.WaitFor(Function() RozhraniServer.IsInPridrzeni() = "202", 10, "the held call")
+                CekejStav(11)
+                CekejStav(2)
+                Ui.Run(Sub() Okno.MyButton_Cerveny.PerformClick())
+                Ui.WaitFor(Function() Okno.dt_History.Rows.Count > Pred, 10, "the SADC of the call")
+                Assert.Equal("0241555666", Ui.Get(Function() Okno.dt_History.Rows(Okno.dt_History.Rows.Count - 1)("TelephoneNumber").ToString))
+            Finally
+                Ui.Run(Sub()
+                           Dim Seznam = DalsaRio.My.MyProject.Forms.frmSeznamV
+                           Seznam.TextBox_Filtr_TelefonniSeznam.Text = ""
+                           Seznam.Button_Seznam_Vse.PerformClick()
+                       End Sub)
+                Zavesit(Eva)
+            End Try
+        End Using
     End Sub
 End Class
