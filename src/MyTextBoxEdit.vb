@@ -361,7 +361,8 @@ Public Class MyTextBoxEdit
             MyPolozkaText = ComboBox1.Text
             ComboBox2.Text = ComboBox1.Text
             ' A picked type is put into ComboBox2 as its placeholder, so the value field starts
-            ' empty and grey.
+            ' empty and grey; ComboBox2_TextChanged has just taken the type for the value.
+            mHodnotaText = ""
             mBackVisible = True
             ' SelectionLength 0 removes the highlight that the pick leaves on the text.
             ComboBox1.SelectionLength = 0

@@ -100,6 +100,8 @@ Public Class PhoneBookTests
             Dim Polozka = Editor.SplitContainer1.Panel2.Controls.OfType(Of MyContactItem).Last
             Vyvolej(Polozka.MePictureBox, "OnClick", EventArgs.Empty)
             Polozka.MeTextBoxEdit.ComboBox1.SelectedItem = d.Split("="c)(0)
+            ' The picked type is only the grey hint of the value field, which waits for the value.
+            Assert.Equal("|True", Polozka.MeTextBoxEdit.MyHodnotaText & "|" & Polozka.MeTextBoxEdit.ComboBox2.Visible)
             Pis(Polozka.MeTextBoxEdit, d.Split("="c)(1))
         Next
     End Sub
