@@ -311,7 +311,6 @@ Public Class frmImport
                     If myDR.Count Then
                         CelkemExp += 1
                     Else
-                        CelkemVy += 1
                         Dim newDR As DataRow
                         newDR = frmClientDORMETOR.dt_Contacts.NewRow
                         newDR("Index") = Val(frmClientDORMETOR.dt_Contacts.Compute("Max(Index)", "").ToString) + 1
@@ -347,6 +346,7 @@ Public Class frmImport
                         newDR("Other") = Other
                         newDR("OtherSearch") = OtherSearch
                         frmClientDORMETOR.dt_Contacts.Rows.Add(newDR)
+                        CelkemVy += 1
                     End If
                 Else
                     CelkemErr += 1

@@ -285,11 +285,12 @@ Public Class PhoneBookTests
             Dim Hlasky = Soubor(Function() Import.CmdOutlook, Csv, 0, False, True)
             Assert.Contains("Chybný,0602000009", Hlasky)
             Assert.Contains("Zpracováno řádků: 4 " & vbCrLf & "Nově přidáno: 2 " & vbCrLf & "Již v seznamu: 1 " & vbCrLf & "Chybných řádků: 1", Hlasky)
-            ' A DSW file (fixed columns, no header), semicolons, into the central book: a short row and one without a name.
+            ' A DSW file (fixed columns, no header), semicolons, into the central book: a short row, one
+            ' without a name and one with a filled column past the known ones.
             Dim Dsw = IO.Path.Combine(Adresar, "kontakty.dsw")
-            Dim Radek = Function(Jmeno As String) String.Join(";", Enumerable.Range(0, 41).Select(Function(i) If(i = 5, "Import", If(i = 6, Jmeno, If(i = 18, "0602000003", If(i = 40, "z DSW", ""))))))
-            IO.File.WriteAllLines(Dsw, {Radek("Importovaný DSW"), "Import;krátký;řádek", Radek("")}, Text.Encoding.Default)
-            Assert.Contains("Zpracováno řádků: 3 " & vbCrLf & "Nově přidáno: 1 " & vbCrLf & "Již v seznamu: 0 " & vbCrLf & "Chybných řádků: 2", Soubor(Function() Import.Import, Dsw, 1, True, False))
+            Dim Radek = Function(Jmeno As String, Sloupcu As Integer) String.Join(";", Enumerable.Range(0, Sloupcu).Select(Function(i) If(i = 5, "Import", If(i = 6, Jmeno, If(i = 18, "0602000003", If(i >= 40, "z DSW", ""))))))
+            IO.File.WriteAllLines(Dsw, {Radek("Importovaný DSW", 41), "Import;krátký;řádek", Radek("", 41), Radek("Široký", 53)}, Text.Encoding.Default)
+            Assert.Contains("Zpracováno řádků: 4 " & vbCrLf & "Nově přidáno: 1 " & vbCrLf & "Již v seznamu: 0 " & vbCrLf & "Chybných řádků: 3", Soubor(Function() Import.Import, Dsw, 1, True, False))
             CekejSEW2("Importovaný, Jan", "Importovaná Eva", "Importovaný DSW")
             ' Exports: the own book with commas and quotes, the central one with semicolons, the history.
             Dim Pocty = Ui.Get(Function() {Okno.dt_Contacts.Select("Typ = 1").Length, Okno.dt_Contacts.Select("Typ = 0").Length, Okno.dt_History.Rows.Count})
