@@ -34,7 +34,7 @@ Friend Module Klient
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True})
         AddHandler Server.OutputDataReceived, Sub(s, e) Debug.WriteLine(e.Data)
         Server.BeginOutputReadLine()
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() StopServer()
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() StopServer()
         Dim Konec As Date = Now.AddSeconds(20)
         Do
             Try
