@@ -70,6 +70,18 @@ Partial Public Class frmClientDORMETOR
     ''' Any exception goes to Vyjimka, and the remaining steps are skipped.
     ''' </summary>
     Private Sub frmClientDORMETOR_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Under Mono, Load comes again each time ShowInTaskbar makes the window anew, its child
+        ' windows then stacked in reverse: the form is set up once, the stacking put right.
+        Static Nacteno As Boolean
+        If Nacteno Then
+            BeginInvoke(Sub()
+                            For i As Integer = 1 To Controls.Count
+                                Controls(Controls.Count - 1).BringToFront()
+                            Next
+                        End Sub)
+            Exit Sub
+        End If
+        Nacteno = True
         Try
             Lang = 0
             frmStart.ExitAll = 3
@@ -228,7 +240,8 @@ Partial Public Class frmClientDORMETOR
                 StavovýŘádekToolStripMenuItem.Checked = CBool(IIf(RegGet("StavovyRadek", "1", "Zobrazeni") = "0", False, True))
                 ToolStripMenuItem_ZobrazitTextNaZalozkach.Checked = CBool(IIf(RegGet("TextNaZalozkach", "1", "Zobrazeni") = "0", False, True))
                 NastavStavPobocky(CInt(Val(RegGet("StavPobocky", "0", "Konstanty"))))
-                ShowInTaskbar = CBool(IIf(RegGet("ZobrLista", "1", "Konstanty") = "0", False, True))
+                ' Set once Load is over: under Mono, set inside Load it leaves a second, dead window.
+                BeginInvoke(Sub() ShowInTaskbar = CBool(IIf(RegGet("ZobrLista", "1", "Konstanty") = "0", False, True)))
                 NotifyIcon1.Visible = CBool(IIf(RegGet("ZobrOznamOblast", "1", "Konstanty") = "0", False, True))
             End If
             ' The local service is started before any automatic login.

@@ -252,8 +252,9 @@ Partial Public Class frmClientDORMETOR
                         If Len(s) <> 0 Then
                             c_Rows = dt_Contacts.Select("TelephoneNumber='" & s & "'")
                             If c_Rows.Count <> 0 Then
+                                ' A contact in both books is listed once, or the message goes to it twice.
                                 For Index = 0 To c_Rows.GetUpperBound(0)
-                                    If frmSendMsg.Visible Then frmSendMsg.CheckedListBox1.Items.Add(c_Rows(Index).Item("NamePhone").ToString & " (" & s & ")")
+                                    If frmSendMsg.Visible AndAlso Not frmSendMsg.CheckedListBox1.Items.Contains(c_Rows(Index).Item("NamePhone").ToString & " (" & s & ")") Then frmSendMsg.CheckedListBox1.Items.Add(c_Rows(Index).Item("NamePhone").ToString & " (" & s & ")")
                                 Next
                             Else
                                 frmSendMsg.CheckedListBox1.Items.Add("Pobočka " & s & " (" & s & ")")

@@ -95,6 +95,9 @@ Public Class frmSetting
 
         ChkSaveClipboard.Checked = IIf(RegGet("Clipboard", "0", "Konstanty") = "0", False, True)
 
+        ' Under Mono the grid makes its columns anew when its window is made, on this hidden page
+        ' only when the page is shown; made here (page first), it keeps the columns set below.
+        Dim Okno As IntPtr = MyGroupPanel3.Handle : Okno = DataGridKey.Handle
         DataGridKey.DataSource = frmClientDORMETOR.DataKey
 
         DataGridKey.Columns(0).Width = 106
