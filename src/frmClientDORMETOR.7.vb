@@ -240,6 +240,13 @@ Partial Public Class frmClientDORMETOR
         ToolStripMenuItem_ZobrazitTextNaZalozkach.Checked = Not (ToolStripMenuItem_ZobrazitTextNaZalozkach.Checked)
     End Sub
 
+    Private Sub ToolStripMenuItem_ZobrazitTextNaZalozkach_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_ZobrazitTextNaZalozkach.CheckedChanged
+        ' A hidden text waits in the tab's Tag until it is shown again.
+        For Each Zalozka As TabPage In TabControl1.TabPages
+            If ToolStripMenuItem_ZobrazitTextNaZalozkach.Checked Then Zalozka.Text = CStr(Zalozka.Tag) Else Zalozka.Tag = Zalozka.Text : Zalozka.Text = ""
+        Next
+    End Sub
+
     Private Sub ToolStripMenuItem_SmazatVlastniSeznam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_SmazatVlastniSeznam.Click
         Dim i As Integer
         Dim dr() As System.Data.DataRow
