@@ -96,6 +96,9 @@ Partial Public Class frmClientDORMETOR
 
     Private Sub NastaveníToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NastaveníToolStripMenuItem.Click
         frmSetting.ShowDialog()
+        ' Under Mono a dialog kept after the main window was made anew (opacity, taskbar) is later
+        ' found disposed when shown again; each opening gets a new one.
+        frmSetting.Dispose()
 
     End Sub
 
