@@ -164,6 +164,9 @@ Partial Public Class frmClientDORMETOR
     Private Sub ToolStripMenuItem_PridrzetHovor_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_PridrzetHovor.Click
         ' ShowDialog blocks, so Zjisti_Cislo runs only after frmSeznamV has closed.
         frmSeznamV.ShowDialog()
+        ' Each opening gets a new picker: a kept one lists the contacts of the main window it was
+        ' made with, which under Mono stays even after the main window is made anew (language).
+        frmSeznamV.Dispose()
         Pob_Pridrzeni(Zjisti_Cislo)
     End Sub
 

@@ -315,50 +315,64 @@ Public Class PhoneBookTests
         End Try
     End Sub
 
+    ''' <summary>Nastroje > Jazyk, English and back: frmStart makes the main window anew each time.</summary>
+    Private Shared Sub NoveOkno()
+        For Each Jazyk In {"radEn|State: idle", "radCZ|Stav: volno"}
+            Dim Stare = Ui.Get(Function() Okno)
+            Ui.Modal(Sub() Stare.JazykToolStripMenuItem.PerformClick(),
+                     Sub(f)
+                         CType(f.Controls.Find(Jazyk.Split("|"c)(0), True)(0), RadioButton).Checked = True
+                         CType(f, frmLanguage).Button_OK.PerformClick()
+                     End Sub)
+            Ui.WaitFor(Function() Application.OpenForms.OfType(Of frmClientDORMETOR).Any(Function(o) o IsNot Stare AndAlso o.Visible) AndAlso
+                           Okno.ToolStripStatusTelefon.Text = Jazyk.Split("|"c)(1), 30, "the main window made anew")
+        Next
+        Knihy()
+    End Sub
+
+    ''' <summary>Twice: the second time after the main window was made anew, whose contacts the picker must list.</summary>
     <Fact>
     Public Sub NumberPickedFromTheBooksIsDialledAsTheHeldCallsNewParty()
         Knihy()
         CekejStav(3)
-        Using Eva As New Telefon("svoboda", "heslo2")
-            Try
-                Ui.Run(Sub()
-                           Okno.TabControl1.SelectedTab = Okno.TabPage2
-                           Okno.TextBoxDial.Text = "202"
-                           Okno.MyButton_Zeleny.PerformClick()
-                       End Sub)
-                Eva.Cekej("DISC")
-                Eva.Posli("ANSS")
-                CekejStav(2)
-                Dim Pred = Ui.Get(Function() Okno.dt_History.Rows.Count)
-                ' Hovor > Pridrzet: the picker filtered by text and group, a contact's telephone icon, OK.
-                Dim Nabidka As String() = Nothing, Vybrano As String = ""
-                Ui.Modal(Sub() Okno.ToolStripMenuItem_PridrzetHovor.PerformClick(),
-                         Sub(f)
-                             Dim Seznam = CType(f, frmSeznamV)
-                             Seznam.TextBox_Filtr_TelefonniSeznam.Text = "0"
-                             Seznam.ComboBox_VyberSkupiny.SelectedItem = "Dodavatelé"
-                             Nabidka = Seznam.DataC.Cast(Of DataRowView).Select(Function(r) r("NamePhone").ToString).OrderBy(Function(j) j).ToArray
-                             Klikni(Seznam.TemplateListBox1, Radek(Seznam.TemplateListBox1, "NamePhone", "Autoservis Kovář"), "PB_TelephoneNumber")
-                             Vybrano = Seznam.TextBox1.Text
-                             Seznam.Button1.PerformClick()
-                         End Sub)
-                Assert.Equal({"Autoservis Kovář", "Tiskárna Merkur"}, Nabidka)
-                Assert.Equal("0241555666", Vybrano)
-                ' Eva waits on hold while the number rings back, then talks.
-                Ui.WaitFor(Function() RozhraniServer.IsInPridrzeni() = "202", 10, "the held call")
-                CekejStav(11)
-                CekejStav(2)
-                Ui.Run(Sub() Okno.MyButton_Cerveny.PerformClick())
-                Ui.WaitFor(Function() Okno.dt_History.Rows.Count > Pred, 10, "the SADC of the call")
-                Assert.Equal("0241555666", Ui.Get(Function() Okno.dt_History.Rows(Okno.dt_History.Rows.Count - 1)("TelephoneNumber").ToString))
-            Finally
-                Ui.Run(Sub()
-                           Dim Seznam = DalsaRio.My.MyProject.Forms.frmSeznamV
-                           Seznam.TextBox_Filtr_TelefonniSeznam.Text = ""
-                           Seznam.Button_Seznam_Vse.PerformClick()
-                       End Sub)
-                Zavesit(Eva)
-            End Try
-        End Using
+        For Each Kolo In {1, 2}
+            If Kolo = 2 Then NoveOkno()
+            Using Eva As New Telefon("svoboda", "heslo2")
+                Try
+                    Ui.Run(Sub()
+                               Okno.TabControl1.SelectedTab = Okno.TabPage2
+                               Okno.TextBoxDial.Text = "202"
+                               Okno.MyButton_Zeleny.PerformClick()
+                           End Sub)
+                    Eva.Cekej("DISC")
+                    Eva.Posli("ANSS")
+                    CekejStav(2)
+                    Dim Pred = Ui.Get(Function() Okno.dt_History.Rows.Count)
+                    ' Hovor > Pridrzet: the picker filtered by text and group, a contact's telephone icon, OK.
+                    Dim Nabidka As String() = Nothing, Vybrano As String = ""
+                    Ui.Modal(Sub() Okno.ToolStripMenuItem_PridrzetHovor.PerformClick(),
+                             Sub(f)
+                                 Dim Seznam = CType(f, frmSeznamV)
+                                 Seznam.TextBox_Filtr_TelefonniSeznam.Text = "0"
+                                 Seznam.ComboBox_VyberSkupiny.SelectedItem = "Dodavatelé"
+                                 Nabidka = Seznam.TemplateListBox1.Items.Cast(Of DataRowView).Select(Function(r) r("NamePhone").ToString).OrderBy(Function(j) j).ToArray
+                                 If Nabidka.Contains("Autoservis Kovář") Then Klikni(Seznam.TemplateListBox1, Radek(Seznam.TemplateListBox1, "NamePhone", "Autoservis Kovář"), "PB_TelephoneNumber")
+                                 Vybrano = Seznam.TextBox1.Text
+                                 Seznam.Button1.PerformClick()
+                             End Sub)
+                    Assert.Equal({"Autoservis Kovář", "Tiskárna Merkur"}, Nabidka)
+                    Assert.Equal("0241555666", Vybrano)
+                    ' Eva waits on hold while the number rings back, then talks.
+                    Ui.WaitFor(Function() RozhraniServer.IsInPridrzeni() = "202", 10, "the held call")
+                    CekejStav(11)
+                    CekejStav(2)
+                    Ui.Run(Sub() Okno.MyButton_Cerveny.PerformClick())
+                    Ui.WaitFor(Function() Okno.dt_History.Rows.Count > Pred, 10, "the SADC of the call")
+                    Assert.Equal("0241555666", Ui.Get(Function() Okno.dt_History.Rows(Okno.dt_History.Rows.Count - 1)("TelephoneNumber").ToString))
+                Finally
+                    Zavesit(Eva)
+                End Try
+            End Using
+        Next
     End Sub
 End Class
