@@ -339,6 +339,7 @@ Partial Public Class frmClientDORMETOR
                                 These.Item("TelephoneNumber") = Opravneni(3)
                                 These.Item("ForwardTo") = Opravneni(4)
                             Next
+                            dt_Call_Fronta.AcceptChanges()
                         End If
                     Else
                         If Opravneni(1) = "1" Then
