@@ -114,17 +114,23 @@ Partial Public Class frmClientDORMETOR
         ''----------------------------------- DATAGRIDVIEW --------------------------------------------''
         bindingSource_CallNA.DataSource = dt_CallNA
         ' The name lookups below depend on the columns this binding generates from dt_CallNA.
+        ' Under Mono a grid binds anew, making its columns again, when its window is created (when
+        ' its tab is first shown), so the window is made before the columns are set up.
+        Dim OknoGridu As IntPtr = DataGridView_CallNA.Handle
         DataGridView_CallNA.DataSource = bindingSource_CallNA
 
         REM Nazvi sloupce DataGrid
         Dim Tel_Cislo_l As New DataGridViewLinkColumn
         REM Kopie sloupce Tel_Cislo
         Tel_Cislo_l.Name = "Tel_CisloC"
+        ' The data column is given before the column is added: Mono finds its data only then.
+        Tel_Cislo_l.DataPropertyName = DataGridView_CallNA.Columns.Item("Tel_Cislo").DataPropertyName
         REM prida sloupce do Gridu
         DataGridView_CallNA.Columns.Add(Tel_Cislo_l)
         REM prida sloupce do Gridu
         Dim Pobocka_l As New DataGridViewLinkColumn
         Pobocka_l.Name = "PobockaC"
+        Pobocka_l.DataPropertyName = DataGridView_CallNA.Columns.Item("Pobocka").DataPropertyName
         DataGridView_CallNA.Columns.Add(Pobocka_l)
 
         REM Skryti sloupců
@@ -142,7 +148,6 @@ Partial Public Class frmClientDORMETOR
         DataGridView_CallNA.Columns.Item("Cas_Aktualizace").HeaderText = My.Resources.Resource1.DataGridView_CallNA_Cas_Aktualizace
 
         REM Stejny zdroj dat pro duplikovaný sloupec a nastavení aby se mohl setrit
-        DataGridView_CallNA.Columns.Item("Tel_CisloC").DataPropertyName = DataGridView_CallNA.Columns.Item("Tel_Cislo").DataPropertyName
         ' A link column is not sortable by default, so sorting is switched on here.
         DataGridView_CallNA.Columns.Item("Tel_CisloC").SortMode = DataGridViewColumnSortMode.Automatic
         ' DisplayIndex also counts hidden columns, and setting it shifts the other columns, so
@@ -150,7 +155,6 @@ Partial Public Class frmClientDORMETOR
         DataGridView_CallNA.Columns.Item("Tel_CisloC").DisplayIndex = 5
 
         REM Stejny zdroj dat pro duplikovaný sloupec a nastavení aby se mohl setrit
-        DataGridView_CallNA.Columns.Item("PobockaC").DataPropertyName = DataGridView_CallNA.Columns.Item("Pobocka").DataPropertyName
         DataGridView_CallNA.Columns.Item("PobockaC").SortMode = DataGridViewColumnSortMode.Automatic
         DataGridView_CallNA.Columns.Item("PobockaC").DisplayIndex = 4
 
