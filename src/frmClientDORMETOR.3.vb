@@ -220,6 +220,9 @@ Partial Public Class frmClientDORMETOR
                 If DataGridView_CallNA.Columns(i1).HeaderText = stouston Then
                     ' IIf returns Object, hence the CInt/CType. "1" means ascending, any other
                     ' value descending, and a missing key defaults to ascending.
+                    ' Under Mono the grid's Sort does nothing while the grid is empty, as it is here;
+                    ' the binding source keeps the order for the rows to come.
+                    bindingSource_CallNA.Sort = DataGridView_CallNA.Columns(i1).DataPropertyName & IIf(RegGet("Call_NA_SortColumnD", "1", "Zobrazeni") = "1", " ASC", " DESC")
                     DataGridView_CallNA.Sort(DataGridView_CallNA.Columns(i1), CType(CInt(IIf(RegGet("Call_NA_SortColumnD", "1", "Zobrazeni") = "1", ListSortDirection.Ascending, ListSortDirection.Descending)), ListSortDirection))
                     Exit For
                 End If
