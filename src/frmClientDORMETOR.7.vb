@@ -519,9 +519,9 @@ Partial Public Class frmClientDORMETOR
 #End Region
 #Region "DataGridView_CallNA"
 
-    Private Sub DataGridView_CallNA_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_CallNA.CellContentDoubleClick
+    Private Sub DataGridView_CallNA_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_CallNA.CellDoubleClick
         ' Columns 8 and 9 hold numbers to dial, read from CurrentCell, which the double click has
-        ' made the clicked cell.
+        ' made the clicked cell. The cell's double click is handled: Mono raises none for its content.
         If e.ColumnIndex = 8 Then 'Vytocit Telefon 1 
             RozhraniServer.Pob_Dial(DataGridView_CallNA.CurrentCell.Value.ToString)
         ElseIf e.ColumnIndex = 9 Then
