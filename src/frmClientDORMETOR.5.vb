@@ -62,6 +62,7 @@ Partial Public Class frmClientDORMETOR
                             RozhraniServer.Send("STAS")
                             If Opravneni(18) = "1" Then 'uzivatel ma povoleny modul call center overview
                                 CallSA_Modul = True
+                                If TabControl1.TabPages.Item("TabPage5") Is Nothing Then TabControl1.TabPages.Add(TabPage5)
                                 dt_CallNA.Clear()
                                 RozhraniServer.Send("NAIS")
 
@@ -74,6 +75,7 @@ Partial Public Class frmClientDORMETOR
                             End If
                             If Module1.Opravneni(2) Then
                                 CALLModul = True
+                                If TabControl1.TabPages.Item("TabPage4") Is Nothing Then TabControl1.TabPages.Insert(3, TabPage4)
                                 SASkupiny = Opravneni(15)
                             Else
                                 CALLModul = False
