@@ -67,6 +67,9 @@ Partial Public Class frmClientDORMETOR
     ''' Any exception goes to Vyjimka, and the remaining steps are skipped.
     ''' </summary>
     Private Sub frmClientDORMETOR_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again whenever the window is made anew (shown after Hide, ShowInTaskbar
+        ' changed); the form is set up once.
+        If dt_Key.Columns.Count <> 0 Then Exit Sub
         Try
             Lang = 0
             frmStart.ExitAll = 3
