@@ -1,0 +1,161 @@
+Imports System.Runtime.InteropServices
+Imports DalsaRio
+
+''' <summary>
+''' A start with switches is a process of its own, as a user runs it (mono DalsaRio.exe …), since it
+''' ends the process. It gets a home of its own with a copy of the test run's settings, so its
+''' requests under CMD stay apart from the running copy's.
+''' </summary>
+Public Class PrikazovaRadkaTests
+    Private Shared Function Spust(ByVal Prepinace As String) As Process
+        Dim Home As String = Environment.GetEnvironmentVariable("HOME"), Domov As String = IO.Path.Combine(Home, "spusteni")
+        Dim Nastaveni As String = IO.Path.Combine(Home, ".mono/registry/CurrentUser/software/dralanix-soft/manager hipath client/pbxserver/values.xml")
+        ' The copy is read from disk: the run's own settings must have reached it.
+        Ui.WaitFor(Function() IO.File.Exists(Nastaveni) AndAlso IO.File.ReadAllText(Nastaveni).Contains(Klient.Port.ToString), 10, "the settings on disk")
+        If IO.Directory.Exists(Domov) Then IO.Directory.Delete(Domov, True)
+        For Each Soubor As String In IO.Directory.GetFiles(IO.Path.Combine(Home, ".mono"), "*", IO.SearchOption.AllDirectories)
+            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Domov & Soubor.Substring(Home.Length)))
+            IO.File.Copy(Soubor, Domov & Soubor.Substring(Home.Length))
+        Next
+        Dim Start As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DalsaRio.exe") & """ " & Prepinace) With {.UseShellExecute = False, .WorkingDirectory = Domov}
+        Start.EnvironmentVariables("HOME") = Domov
+        Return Process.Start(Start)
+    End Function
+
+    Private Shared Sub Skonci(ByVal Kopie As Process)
+        Try
+            Assert.True(Kopie.WaitForExit(30000), "The start did not end.")
+        Finally
+            If Not Kopie.HasExited Then Kopie.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>-N and -P log in as that user (202), -I dials once logged in, -END ends after it.</summary>
+    <Fact>
+    Public Sub JmenoHesloVytoceniAKonec()
+        Klient.Start()
+        Using Petr As New Telefon("dvorak", "heslo3")
+            Dim Kopie As Process = Spust("-N svoboda -P heslo2 -I 203 -END")
+            Try
+                Assert.Contains("(202)", Petr.Cekej("DISC", 30))
+            Finally
+                Skonci(Kopie)
+                Petr.Posli("CLRS")
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>-H hangs up the user's call, -F type number sets call forwarding (type 1: kind 10, receive 2).</summary>
+    <Fact>
+    Public Sub ZaveseniAPresmerovani()
+        Klient.Start()
+        Using Eva As New Telefon("svoboda", "heslo2"), Petr As New Telefon("dvorak", "heslo3")
+            Eva.Posli("DIAS203")
+            Petr.Cekej("STAC1")
+            Skonci(Spust("-N svoboda -P heslo2 -H -F 1 777 -END"))
+            Petr.Cekej("STAC3")
+            Try
+                Eva.Posli("POV1")
+                Assert.Contains(Chr(11) & "777" & Chr(11), Eva.Cekej("POV2"))
+            Finally
+                Eva.Posli("POR10" & vbTab & "10" & vbTab & "2" & vbTab)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A wrong password on the command line shows its message and waits, not logged in, with no other
+    ''' box: -END hides the window while it is set up, on which Mono would set it up twice ("Error").
+    ''' </summary>
+    <Fact>
+    Public Sub ChybneHeslo()
+        Klient.Start()
+        Dim Kopie As Process = Spust("-N svoboda -P spatne -I 203 -END")
+        Try
+            Dim Zprava As IntPtr = XOkna.Najdi("Chybné přihlášení", 30)
+            Assert.NotEqual(IntPtr.Zero, Zprava)
+            Assert.Equal(IntPtr.Zero, XOkna.Najdi("Error", 0))
+            XOkna.Zavri(Zprava)
+        Finally
+            Kopie.Kill()
+        End Try
+    End Sub
+
+    ''' <summary>/? shows the help box and, once it is closed, ends without connecting.</summary>
+    <Fact>
+    Public Sub Napoveda()
+        Klient.Start()
+        Dim Kopie As Process = Spust("/?")
+        Try
+            Dim Napoveda As IntPtr = XOkna.Najdi(DalsaRio.My.Resources.Resource1.Cmd_MsgboxTitle, 30)
+            Assert.NotEqual(IntPtr.Zero, Napoveda)
+            XOkna.Zavri(Napoveda)
+        Finally
+            Skonci(Kopie)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A second start without -R leaves its request under CMD and ends; the running copy's
+    ''' Timer_CMD carries it out once logged in: it dials and shows the window. Under Mono another
+    ''' copy goes by the runtime's name (mono-sgen), so PrevInstance does not see it: the keys are
+    ''' written here as that start writes them.
+    ''' </summary>
+    <Fact>
+    Public Sub PozadavekDruhehoSpusteni()
+        Klient.Start()
+        Using Eva As New Telefon("svoboda", "heslo2")
+            Ui.Run(Sub()
+                       Okno.WindowState = FormWindowState.Minimized
+                       RegSet("Dial", "202", "CMD")
+                       RegSet("WindowState", "1", "CMD")
+                   End Sub)
+            Assert.Contains("(201)", Eva.Cekej("DISC"))
+            Ui.WaitFor(Function() AktStavPobocky = 11 AndAlso RegGet("Dial", "", "CMD") = "" AndAlso Okno.WindowState = FormWindowState.Normal, 10, "the request")
+            Eva.Posli("CLRS")
+        End Using
+        Ui.WaitFor(Function() AktStavPobocky = 3, 10, "the idle line")
+    End Sub
+End Class
+
+''' <summary>A user's hand on another process's window: finds it by its title, closes it (WM_DELETE_WINDOW).</summary>
+Friend Module XOkna
+    <StructLayout(LayoutKind.Sequential, Size:=192)>
+    Private Structure XClientMessageEvent
+        Dim Typ As Integer, Serial As IntPtr, Odeslana As Integer, Displej As IntPtr, Okno As IntPtr, Zprava As IntPtr, Format As Integer, Data0 As IntPtr
+    End Structure
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal Nazev As IntPtr) As IntPtr
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (ByVal d As IntPtr) As Integer
+    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal d As IntPtr) As IntPtr
+    Private Declare Function XQueryTree Lib "libX11.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByRef Koren As IntPtr, ByRef Rodic As IntPtr, ByRef Deti As IntPtr, ByRef Pocet As Integer) As Integer
+    Private Declare Function XFetchName Lib "libX11.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByRef Nazev As IntPtr) As Integer
+    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal d As IntPtr, ByVal Nazev As String, ByVal Existujici As Boolean) As IntPtr
+    Private Declare Function XSendEvent Lib "libX11.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByVal Sirit As Boolean, ByVal Maska As IntPtr, ByRef Udalost As XClientMessageEvent) As Integer
+
+    ''' <summary>Waits until a top-level window has this title; returns it, or Zero when none came.</summary>
+    Friend Function Najdi(ByVal Titulek As String, ByVal Sekund As Integer) As IntPtr
+        Dim d As IntPtr = XOpenDisplay(IntPtr.Zero), Konec As Date = Now.AddSeconds(Sekund)
+        Try
+            Do
+                Dim Koren, Rodic, Deti, Nazev As IntPtr, Pocet As Integer
+                XQueryTree(d, XDefaultRootWindow(d), Koren, Rodic, Deti, Pocet)
+                For i As Integer = 0 To Pocet - 1
+                    Dim w As IntPtr = Marshal.ReadIntPtr(Deti, i * IntPtr.Size)
+                    If XFetchName(d, w, Nazev) <> 0 AndAlso Marshal.PtrToStringAnsi(Nazev) = Titulek Then Return w
+                Next
+                Threading.Thread.Sleep(200)
+            Loop Until Now > Konec
+            Return IntPtr.Zero
+        Finally
+            XCloseDisplay(d)
+        End Try
+    End Function
+
+    Friend Sub Zavri(ByVal w As IntPtr)
+        Dim d As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Dim Udalost As New XClientMessageEvent With {.Typ = 33, .Okno = w, .Format = 32,
+            .Zprava = XInternAtom(d, "WM_PROTOCOLS", False), .Data0 = XInternAtom(d, "WM_DELETE_WINDOW", False)}
+        XSendEvent(d, w, False, IntPtr.Zero, Udalost)
+        XCloseDisplay(d)
+    End Sub
+End Module
