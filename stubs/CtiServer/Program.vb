@@ -15,6 +15,8 @@ Public Class Session
     Public Stream As NetworkStream
     Public U As User
     Public Alive As Boolean = True
+    ''' <summary>The client's address, kept from the start: a closed socket no longer has one.</summary>
+    Public Peer As String
 
     ''' <summary>Type, then each field followed by a tab, then CR (the client cuts at tab+CR).</summary>
     Public Sub Send(typ As String, ParamArray fields() As String)
@@ -29,7 +31,7 @@ Public Class Session
     End Sub
 
     Public Function Who() As String
-        Return If(U Is Nothing, "(" & Client.Client.RemoteEndPoint.ToString & ")", U.Ext)
+        Return If(U Is Nothing, "(" & Peer & ")", U.Ext)
     End Function
 
     Public Sub Run()
@@ -100,7 +102,7 @@ Public Module Program
         listener.Start()
         Do
             Dim c = listener.AcceptTcpClient()
-            Dim s As New Session With {.Client = c, .Stream = c.GetStream()}
+            Dim s As New Session With {.Client = c, .Stream = c.GetStream(), .Peer = c.Client.RemoteEndPoint.ToString}
             SyncLock Lk
                 Sessions.Add(s)
             End SyncLock
