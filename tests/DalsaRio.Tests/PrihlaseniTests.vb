@@ -243,8 +243,8 @@ Public Class IkonaTests
     <Fact>
     Public Sub UkonceniZavreOkno()
         Klient.Start()
-        ' The login's answers are all in once the speed-dial keys (ZKRC, asked last) are.
-        Ui.WaitFor(Function() Okno.dt_Key.Rows(0)("Number").ToString = "202", 10, "ZKRC")
+        ' The line state, the login's first answer, is in once the books are.
+        Ui.WaitFor(Function() Okno.dt_Contacts.Rows.Count > 0, 10, "the books")
         Try
             Ui.Run(Sub()
                        Okno.ToolStripMenuItem_Display.Checked = False
