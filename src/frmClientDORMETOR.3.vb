@@ -74,7 +74,7 @@ Partial Public Class frmClientDORMETOR
         ' windows then stacked in reverse: the form is set up once, the stacking put right.
         Static Nacteno As Boolean
         If Nacteno Then
-            BeginInvoke(Sub()
+            If IsHandleCreated Then BeginInvoke(Sub()
                             For i As Integer = 1 To Controls.Count
                                 Controls(Controls.Count - 1).BringToFront()
                             Next
