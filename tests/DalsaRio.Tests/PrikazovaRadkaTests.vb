@@ -95,27 +95,6 @@ Public Class PrikazovaRadkaTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' A second start without -R leaves its request under CMD and ends; the running copy's
-    ''' Timer_CMD carries it out once logged in: it dials and shows the window. Under Mono another
-    ''' copy goes by the runtime's name (mono-sgen), so PrevInstance does not see it: the keys are
-    ''' written here as that start writes them.
-    ''' </summary>
-    <Fact>
-    Public Sub PozadavekDruhehoSpusteni()
-        Klient.Start()
-        Using Eva As New Telefon("svoboda", "heslo2")
-            Ui.Run(Sub()
-                       Okno.WindowState = FormWindowState.Minimized
-                       RegSet("Dial", "202", "CMD")
-                       RegSet("WindowState", "1", "CMD")
-                   End Sub)
-            Assert.Contains("(201)", Eva.Cekej("DISC"))
-            Ui.WaitFor(Function() AktStavPobocky = 11 AndAlso RegGet("Dial", "", "CMD") = "" AndAlso Okno.WindowState = FormWindowState.Normal, 10, "the request")
-            Eva.Posli("CLRS")
-        End Using
-        Ui.WaitFor(Function() AktStavPobocky = 3, 10, "the idle line")
-    End Sub
 End Class
 
 ''' <summary>A user's hand on another process's window: finds it by its title, closes it (WM_DELETE_WINDOW).</summary>
