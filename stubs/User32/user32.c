@@ -1,5 +1,5 @@
 /* Stand-in for the functions of Windows' User32.dll that the program calls, which Mono looks for as
-   libUser32.so next to the program. There is no system-wide hot key here: it keeps the
+   libUser32.so (and libuser32.so) next to the program. There is no system-wide hot key here: it keeps the
    registrations as Windows would, so a key taken by another id is refused and Unregister
    tells whether the id was registered; no key press ever reaches the program through it. */
 #include <stdint.h>
