@@ -22,7 +22,7 @@ Module CommandLine
     Public Function PrevInstance() As Boolean
 
         ' Kontrola, zda již není spuštěna jiná instance programu
-        Return UBound(Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0
+        Return UBound(Procesy.GetProcessesByName(Process.GetCurrentProcess.ProcessName)) > 0
 
     End Function
 

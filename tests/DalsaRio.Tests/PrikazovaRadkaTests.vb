@@ -7,16 +7,20 @@ Imports DalsaRio
 ''' requests under CMD stay apart from the running copy's.
 ''' </summary>
 Public Class PrikazovaRadkaTests
-    Private Shared Function Spust(ByVal Prepinace As String) As Process
+    Private Shared Function Spust(ByVal Prepinace As String, Optional ByVal Kopirovat As Boolean = True) As Process
         Dim Home As String = Environment.GetEnvironmentVariable("HOME"), Domov As String = IO.Path.Combine(Home, "spusteni")
         Dim Nastaveni As String = IO.Path.Combine(Home, ".mono/registry/CurrentUser/software/dralanix-soft/manager hipath client/pbxserver/values.xml")
-        ' The copy is read from disk: the run's own settings must have reached it.
-        Ui.WaitFor(Function() IO.File.Exists(Nastaveni) AndAlso IO.File.ReadAllText(Nastaveni).Contains(Klient.Port.ToString), 10, "the settings on disk")
-        If IO.Directory.Exists(Domov) Then IO.Directory.Delete(Domov, True)
-        For Each Soubor As String In IO.Directory.GetFiles(IO.Path.Combine(Home, ".mono"), "*", IO.SearchOption.AllDirectories)
-            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Domov & Soubor.Substring(Home.Length)))
-            IO.File.Copy(Soubor, Domov & Soubor.Substring(Home.Length))
-        Next
+        If Kopirovat Then
+            ' An earlier start still running would take this one's request as the running copy.
+            Ui.WaitFor(Function() Procesy.GetProcessesByName("DalsaRio").Length = 0, 30, "earlier starts to end")
+            ' The copy is read from disk: the run's own settings must have reached it.
+            Ui.WaitFor(Function() IO.File.Exists(Nastaveni) AndAlso IO.File.ReadAllText(Nastaveni).Contains(Klient.Port.ToString), 10, "the settings on disk")
+            If IO.Directory.Exists(Domov) Then IO.Directory.Delete(Domov, True)
+            For Each Soubor As String In IO.Directory.GetFiles(IO.Path.Combine(Home, ".mono"), "*", IO.SearchOption.AllDirectories)
+                IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Domov & Soubor.Substring(Home.Length)))
+                IO.File.Copy(Soubor, Domov & Soubor.Substring(Home.Length))
+            Next
+        End If
         Dim Start As New ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DalsaRio.exe") & """ " & Prepinace) With {.UseShellExecute = False, .WorkingDirectory = Domov}
         Start.EnvironmentVariables("HOME") = Domov
         Return Process.Start(Start)
@@ -95,6 +99,33 @@ Public Class PrikazovaRadkaTests
         End Try
     End Sub
 
+    ''' <summary>A second start without -R hands its request to the running copy and ends; the running copy dials.</summary>
+    <Fact>
+    Public Sub DruheSpusteniPredaPozadavek()
+        Klient.Start()
+        Using Eva As New Telefon("svoboda", "heslo2")
+            Dim Bezici As Process = Spust("")
+            Try
+                Dim Ladeni As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "spusteni/.mono/registry/CurrentUser/software/dralanix-soft/manager hipath client/debug/values.xml")
+                ' Logged in, the running copy writes the time of each Timer_CMD tick over the copied one.
+                Dim Tik As Func(Of String) = Function()
+                                                 Try
+                                                     Return Text.RegularExpressions.Regex.Match(IO.File.ReadAllText(Ladeni), "Timer_CMD""\s*type=""string"">([^<]*)").Groups(1).Value
+                                                 Catch ex As IO.IOException
+                                                     Return ""
+                                                 End Try
+                                             End Function
+                Dim Kopie As String = Tik()
+                Ui.WaitFor(Function() Tik() <> Kopie AndAlso Tik() <> "", 30, "the running copy's log-in")
+                Skonci(Spust("-I 202", False))
+                Assert.Contains("(201)", Eva.Cekej("DISC", 30))
+            Finally
+                Eva.Posli("CLRS")
+                Bezici.Kill()
+                Bezici.WaitForExit()
+            End Try
+        End Using
+    End Sub
 End Class
 
 ''' <summary>A user's hand on another process's window: finds it by its title, closes it (WM_DELETE_WINDOW).</summary>
