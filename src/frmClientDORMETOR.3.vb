@@ -259,9 +259,14 @@ Partial Public Class frmClientDORMETOR
                 Prihlaseni()
             End If
 
-            ' Read again after the login, so a hide request still applies after Prihlaseni.
+            ' Read again after the login, so a hide request still applies after Prihlaseni. Hidden
+            ' once Load is over, and off the taskbar while still shown: under Mono, inside Load it
+            ' leaves a second, dead window, and a hidden window made anew is shown blank.
             If RegGet("End", "0", "CMD") = "1" Then
-                SkryjAll()
+                BeginInvoke(Sub()
+                                ShowInTaskbar = False
+                                SkryjAll()
+                            End Sub)
             End If
 
 
