@@ -74,8 +74,9 @@ Public Class MyButton
     Public WriteOnly Property SetImage_Up() As Image
         Set(ByVal Value As System.Drawing.Image)
             Image_UP = Value
-            ' Makes Up the current image for the next enable.
+            ' Makes Up the current image, shown at once while the button is enabled.
             Image_Akt = Image_UP
+            If Me.Enabled Then MyBase.BackgroundImage = Image_UP
             Me.Invalidate()
         End Set
     End Property
@@ -97,6 +98,7 @@ Public Class MyButton
     Public WriteOnly Property SetImage_Disable() As Image
         Set(ByVal Value As System.Drawing.Image)
             Image_Disable = Value
+            If Not Me.Enabled Then MyBase.BackgroundImage = Image_Disable
             Me.Invalidate()
         End Set
     End Property
@@ -114,8 +116,9 @@ Public Class MyButton
 
     Protected Overrides Sub OnPaint(ByVal pevent As System.Windows.Forms.PaintEventArgs)
         MyBase.OnPaint(pevent)
-        ' Clearing wipes whatever the base painted, so only the stretched image is visible.
-        pevent.Graphics.Clear(Me.BackColor)
+        ' Clearing wipes whatever the base painted, so only the stretched image is visible. A
+        ' transparent back colour keeps the parent's background that the base painted.
+        If Me.BackColor.A = 255 Then pevent.Graphics.Clear(Me.BackColor)
         If Not Me.BackgroundImage Is Nothing Then
             pevent.Graphics.DrawImage(Me.BackgroundImage, Me.ClientRectangle)
             ' Text is drawn only on the control with this name, at a fixed offset. Without an

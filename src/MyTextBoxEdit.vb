@@ -433,7 +433,7 @@ Public Class MyTextBoxEdit
             ' A picked list item becomes the value. With a name already chosen, TestMode then
             ' moves to display mode 3.
             MyHodnotaText = ComboBox2.Text
-            mBackVisible = True
+            mBackVisible = False
             ComboBox2.SelectionLength = 0
 
             TestMode(True)

@@ -124,7 +124,7 @@ Public Class TemplateItem : Inherits System.Windows.Forms.UserControl
 
         Dim pt1 As Point = New Point(0, Size.Height - 1)
         Dim pt2 As Point = New Point(Size.Width, Size.Height - 1)
-        e.Graphics.DrawLine(New Pen(Color.Black), pt1, pt2)
+        e.Graphics.DrawLine(Pens.Black, pt1, pt2)
 
         MyBase.OnPaint(e)
 
@@ -150,7 +150,7 @@ Public Class TemplateItem : Inherits System.Windows.Forms.UserControl
     End Sub
 
     Friend Sub BindingDataInitialization(ByVal DataItem As System.Data.DataRowView)
-        For ctr As Integer = 0 To mDataBindingItemList.Count - 1
+        For ctr As Integer = 0 To DataBindingItemList.Count - 1
             Dim bindingType As Type = mDataBindingItemList.Item(ctr).BindingControl.GetType
 
             Dim prop As System.Reflection.PropertyInfo = _

@@ -11,7 +11,7 @@ Public Class TemplateListBox
     ''' </summary>
     Private mTemplItemName As String = ""
 
-    Public mTemplItem As TemplateItem
+    Public mTemplItem As New TemplateItem
 
     ''' <summary>
     ''' Holds item positions whose expanded state is the opposite of mItemExpanded, not the
@@ -780,7 +780,7 @@ Public Class TemplateListBox
                 For Each strNameIP As String In rez
                     TargetGraphics.DrawString(strNameIP,
                                               IIf(strNameIP.ToLower = text.ToLower, fontNormal, IIf(TypeOf Ctrl Is LinkLabel, fontLink, Ctrl.Font)),
-                                              IIf(strNameIP.ToLower = text.ToLower, New SolidBrush(System.Drawing.Color.Red), textBrush),
+                                              IIf(strNameIP.ToLower = text.ToLower, Brushes.Red, textBrush),
                                               TargetRect.X + fle,
                                               TargetRect.Y)
                     Dim size2 As SizeF = TargetGraphics.MeasureString(strNameIP, IIf(strNameIP.ToLower = text.ToLower, fontNormal, Ctrl.Font))
@@ -794,6 +794,9 @@ Public Class TemplateListBox
                         End If
                     End If
                 Next
+                fontNormal.Dispose()
+                fontLink.Dispose()
+                textBrush.Dispose()
             End If
             targetGraphicsCtrl.Dispose()
             bmpCtrl.Dispose()
@@ -1040,7 +1043,9 @@ Public Class TemplateListBox
                     End If
                 End If
 
-                e.Graphics.FillRectangle(New SolidBrush(color), rect)
+                Using b As New SolidBrush(color)
+                    e.Graphics.FillRectangle(b, rect)
+                End Using
 
                 ' Without a template name, the row is drawn as plain ToString text.
                 If mTemplItemName.Trim.Length Then
@@ -1049,7 +1054,7 @@ Public Class TemplateListBox
                     ' The separator line spans the template width, not the row width.
                     Dim point2 As New Point(rect.X + mTemplItem.Width, _
                                             rect.Bottom - 1)
-                    Dim pen As New Pen(Color.Black)
+                    Dim pen As Pen = Pens.Black
 
                     e.Graphics.DrawLine(pen, point1, point2)
 
@@ -1076,7 +1081,9 @@ Public Class TemplateListBox
                         color2 = SystemColors.HighlightText
                     End If
 
-                    e.Graphics.DrawString(Items.Item(e.Index).ToString, MyBase.Font, New SolidBrush(color2), New PointF(e.Bounds.X, e.Bounds.Y))
+                    Using b As New SolidBrush(color2)
+                        e.Graphics.DrawString(Items.Item(e.Index).ToString, MyBase.Font, b, New PointF(e.Bounds.X, e.Bounds.Y))
+                    End Using
                 End If
             End If
         End If
@@ -1116,7 +1123,8 @@ Public Class TemplateListBox
         ' The base selects the row under the pointer first, as Windows does before OnMouseDown.
         MyBase.OnMouseDown(e)
         If Items.Count > 0 Then
-            If e.Button = System.Windows.Forms.MouseButtons.Left Then
+            ' A left press with no row selected (below the last row) hits no row.
+            If e.Button = System.Windows.Forms.MouseButtons.Left AndAlso Me.SelectedIndex >= 0 Then
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
                 ' The scroll offset is subtracted from X only, so template control bounds line up
                 ' with the scrolled row. The other mouse handlers follow the same pattern.
@@ -1150,7 +1158,9 @@ Public Class TemplateListBox
                                                                     Rect.Y + flagCtrl.Bounds.Y, _
                                                                     flagCtrl.Width, _
                                                                     flagCtrl.Height)
-                                        PaintControl(flagCtrl, Me.CreateGraphics(), rect2)
+                                        Using g As Graphics = Me.CreateGraphics()
+                                            PaintControl(flagCtrl, g, rect2)
+                                        End Using
                                     End If
 
                                     Exit For
@@ -1225,7 +1235,7 @@ Public Class TemplateListBox
         Dim flagIndex As Integer
         Dim Flag As Boolean = True
 
-        If Items.Count > 0 Then
+        If Items.Count > 0 AndAlso Me.SelectedIndex >= 0 Then
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
                 flagIndex = Scroll.GetScrollBarPos(Me.Handle, 0)
@@ -1270,8 +1280,7 @@ Public Class TemplateListBox
             End If
         End If
 
-        ' This raises DoubleClick; this override does not raise MouseDoubleClick.
-        MyBase.OnDoubleClick(e)
+        MyBase.OnMouseDoubleClick(e)
     End Sub
 
     Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
@@ -1280,7 +1289,7 @@ Public Class TemplateListBox
         Dim flagIndex As Integer
         Dim Flag As Boolean = True
 
-        If Items.Count > 0 Then
+        If Items.Count > 0 AndAlso Me.SelectedIndex >= 0 Then
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
                 flagIndex = Scroll.GetScrollBarPos(Me.Handle, 0)
@@ -1320,7 +1329,9 @@ Public Class TemplateListBox
                                                                     Rect.Y + flagCtrl.Bounds.Y, _
                                                                     flagCtrl.Width, _
                                                                     flagCtrl.Height)
-                                        PaintControl(flagCtrl, Me.CreateGraphics(), rect3)
+                                        Using g As Graphics = Me.CreateGraphics()
+                                            PaintControl(flagCtrl, g, rect3)
+                                        End Using
                                     End If
 
                                     ' The click fires on mouse up. Mouse down only gives the
@@ -1468,10 +1479,9 @@ Public Class TemplateListBox
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
         Select Case keyData
-            ' With no selection, SelectedIndex is -1 and SetItemExpanded throws
-            ' ArgumentOutOfRangeException.
+            ' With no selection (SelectedIndex -1) the row keys do nothing.
             Case Keys.Left
-                SetItemExpanded(SelectedIndex, False)
+                If SelectedIndex >= 0 Then SetItemExpanded(SelectedIndex, False)
 
                 Return True
             Case Keys.Shift Or Keys.Left
@@ -1479,7 +1489,7 @@ Public Class TemplateListBox
 
                 Return True
             Case Keys.Right
-                SetItemExpanded(SelectedIndex, True)
+                If SelectedIndex >= 0 Then SetItemExpanded(SelectedIndex, True)
 
                 Return True
             Case Keys.Shift Or Keys.Right
@@ -1489,7 +1499,7 @@ Public Class TemplateListBox
             ' Tab and Shift+Tab move among the template's focusable controls in the selected row.
             ' Past either end, tab mode ends and the key goes to the normal focus chain.
             Case Keys.Shift Or Keys.Tab
-                If mTemplItem IsNot Nothing Then
+                If mTemplItem IsNot Nothing AndAlso SelectedIndex >= 0 Then
                     If FindPreviousFocusIndex() Then
                         mTabMode = True
 
@@ -1508,7 +1518,7 @@ Public Class TemplateListBox
                     Return MyBase.ProcessCmdKey(msg, keyData)
                 End If
             Case Keys.Tab
-                If mTemplItem IsNot Nothing Then
+                If mTemplItem IsNot Nothing AndAlso SelectedIndex >= 0 Then
                     If FindNextFocusIndex() Then
                         mTabMode = True
 
@@ -1530,8 +1540,8 @@ Public Class TemplateListBox
             ' and the key is still processed normally.
             Case Keys.Return
                 ' mIndexCtrlFocused can stay set while tab mode is off, so these keys act on
-                ' whichever control it last pointed to.
-                If mIndexCtrlFocused <> -1 Then
+                ' whichever control it last pointed to, in the selected row.
+                If mIndexCtrlFocused <> -1 AndAlso SelectedIndex >= 0 Then
                     If TypeOf mTemplItem.Controls(mIndexCtrlFocused) Is LinkLabel OrElse _
                         TypeOf mTemplItem.Controls(mIndexCtrlFocused) Is Button Then
 
@@ -1539,7 +1549,7 @@ Public Class TemplateListBox
                     End If
                 End If
             Case Keys.Space
-                If mIndexCtrlFocused <> -1 Then
+                If mIndexCtrlFocused <> -1 AndAlso SelectedIndex >= 0 Then
                     If TypeOf mTemplItem.Controls(mIndexCtrlFocused) Is CheckBox OrElse _
                             TypeOf mTemplItem.Controls(mIndexCtrlFocused) Is RadioButton OrElse _
                             TypeOf mTemplItem.Controls(mIndexCtrlFocused) Is Button Then
@@ -1625,9 +1635,9 @@ Public Class TemplateListBox
 
         Public Function Add(ByVal item As Object, ByVal IsCollapsed As Boolean) As Integer
             Dim Index As Integer = MyBase.Add(item)
-            ' The flag goes straight to SetItemExpanded as the expanded state, so True expands the
-            ' new item if it is expandable.
-            Me.owner.SetItemExpanded(Index, IsCollapsed)
+            ' The expanded state is the flag's opposite, so False expands the new item if it is
+            ' expandable.
+            Me.owner.SetItemExpanded(Index, Not IsCollapsed)
 
             Return Index
         End Function

@@ -30,7 +30,7 @@ Friend Class UserDisplay
 
     <Browsable(True), Category("My"), Description("Get or Set zobrazený text na display, pokud je prázný, zobrazují se hodiny a číslo pobočky.")> Friend Property DisplayText() As String
         Get
-            DisplayText = Text_Display : Vytocit_Cislo = ""
+            DisplayText = Text_Display
         End Get
 
         Set(ByVal value As String)
@@ -85,8 +85,10 @@ Friend Class UserDisplay
 
         Set(ByVal value As Boolean)
             fce_Povolit = value
-            ' Clock updates depend on the timer, so they stop while the display is disabled.
+            ' Clock updates depend on the timer, so they stop while the display is disabled, and
+            ' so does the paste menu that a right-click attached.
             Timer_Cas.Enabled = fce_Povolit
+            If Not fce_Povolit Then Me.ContextMenuStrip = Nothing
             RefreshDisplay()
         End Set
     End Property

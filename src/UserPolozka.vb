@@ -45,10 +45,10 @@ Public Class UserPolozka
 
     End Sub
     ''' <summary>
-    ''' Despite its name this runs on a single click of the item itself, because it handles
-    ''' Me.Click; clicks on the child picture boxes and labels do not reach it.
+    ''' Runs on a double click of the item itself; the list calls it by name for a double click on
+    ''' a row outside its picture boxes and labels.
     ''' </summary>
-    Private Sub UserPolozka_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click
+    Private Sub UserPolozka_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
         Dim Sendone As UserPolozka = sender
         ' The group list is handed to the edit form only when the form is not already visible,
         ' before it is shown.
@@ -98,8 +98,8 @@ Public Class UserPolozka
 
         ' These static tooltips are set on every call, whether or not the row had data.
         SetControlStaticTooltipText(Me.PB_TelephoneNumber, "Telefonní číslo:" + vbCrLf + "        ")
-        SetControlStaticTooltipText(Me.PB_Mobile, "Telefonní číslo:" + vbCrLf + "        ")
-        SetControlStaticTooltipText(Me.PB_HomePhone, "Telefonní číslo:" + vbCrLf + "        ")
+        SetControlStaticTooltipText(Me.PB_Mobile, "Mobil:" + vbCrLf + "        ")
+        SetControlStaticTooltipText(Me.PB_HomePhone, "Telefon domů:" + vbCrLf + "        ")
 
     End Sub
 

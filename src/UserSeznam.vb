@@ -40,7 +40,7 @@ Public Class UserSeznam
         DataBindingItemList.Add(PB_Detail, "Tag", "Other")
     End Sub
 
-    Private Sub UserSeznam_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click
+    Private Sub UserSeznam_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
         Dim freses As UserSeznam = CType(sender, UserSeznam)
 
         If Module1.Visible_frmEditAddContacts = False Then

@@ -21,6 +21,8 @@ Public Class WinSockClient
     ''' </summary>
     Private ReadBufferD(1024) As [Byte]
     Private ReadDataD As String = ""
+    ''' <summary>Guards ReadDataD, which the read callback fills and GetData empties.</summary>
+    Private ReadDataLock As New Object
     Private VysledekAsyncOperace As IAsyncResult
 
     '______________________________________________________________________________________
@@ -146,12 +148,14 @@ Public Class WinSockClient
                 ii = Comms.GetStream().EndRead(ar)
                 'EndRead completes the read call, expects the IAsyncResult from the BeginRead call in Connect
                 'Begin ReadTimeOutBuffer -------------------------------------------------------------------
-                ReadDataD = ReadDataD & System.Text.Encoding.Default.GetString(ReadBufferD, 0, ii)
-                ' loop over the network stream reading into our buffer while we have data.
-                While Comms.GetStream().DataAvailable
-                    ii = Comms.GetStream().Read(ReadTimeOutBuffer, 0, ReadTimeOutBuffer.Length)
-                    ReadDataD = ReadDataD & System.Text.Encoding.Default.GetString(ReadTimeOutBuffer, 0, ii)
-                End While
+                SyncLock ReadDataLock
+                    ReadDataD = ReadDataD & System.Text.Encoding.Default.GetString(ReadBufferD, 0, ii)
+                    ' loop over the network stream reading into our buffer while we have data.
+                    While Comms.GetStream().DataAvailable
+                        ii = Comms.GetStream().Read(ReadTimeOutBuffer, 0, ReadTimeOutBuffer.Length)
+                        ReadDataD = ReadDataD & System.Text.Encoding.Default.GetString(ReadTimeOutBuffer, 0, ii)
+                    End While
+                End SyncLock
                 'End ReadTimeOutBuffer -------------------------------------------------------------------
                 RaiseEvent Receive_Data(ReadDataD.Length)
                 ' ii is the count from the last read performed. Zero means the peer closed the
@@ -165,6 +169,9 @@ Public Class WinSockClient
                 End If
             End If
         Catch ex As Exception
+            ' A failed read (the peer reset the link) ends the connection as a closed stream does.
+            ConnectedI = False
+            Comms.Close()
             ErrorFile("Chyba při čtení dat ze serveru CTI. " & Err.Erl & "," & Err.Source & " - Error: " & Err.Number & " - " & Err.Description & "(" & ex.Message.ToString & ");" & ex.StackTrace)
         End Try
     End Sub
@@ -173,7 +180,7 @@ Public Class WinSockClient
     Friend Function SendData(ByVal Data As String) As Integer
         ' zde posílá data které jsou na vstupu
         ' a masí se odeslat na gateku IPeček
-        If Data.Substring(0, 4) <> "TESS" Then
+        If Left(Data, 4) <> "TESS" Then
         End If
         Dim WriteBuffer As Byte()
         Dim WriteBufferSize As Integer = 0
@@ -190,7 +197,8 @@ Public Class WinSockClient
             ErrorFile("Nemohu odeslat " & Data & " na server CTI.")
         Finally
             ' This always fires, carrying the bytes written, or 0 when nothing was sent or the
-            ' write failed.
+            ' write failed; the function returns the same count.
+            SendData = WriteBufferSize
             RaiseEvent Send_Data(WriteBufferSize)
         End Try
     End Function
@@ -219,8 +227,10 @@ Public Class WinSockClient
     Friend Function GetData() As String
         ' Returns everything buffered so far and empties the buffer, so each received text is
         ' handed out once.
-        GetData = ReadDataD
-        ReadDataD = ""
+        SyncLock ReadDataLock
+            GetData = ReadDataD
+            ReadDataD = ""
+        End SyncLock
     End Function
 
     Friend Function BytesReceived() As Integer

@@ -258,7 +258,7 @@ Partial Public Class frmClientDORMETOR
                                 For Index = 0 To c_Rows.GetUpperBound(0)
                                     If frmSendMsg.Visible AndAlso Not frmSendMsg.CheckedListBox1.Items.Contains(c_Rows(Index).Item("NamePhone").ToString & " (" & s & ")") Then frmSendMsg.CheckedListBox1.Items.Add(c_Rows(Index).Item("NamePhone").ToString & " (" & s & ")")
                                 Next
-                            Else
+                            ElseIf frmSendMsg.Visible Then
                                 frmSendMsg.CheckedListBox1.Items.Add("Pobočka " & s & " (" & s & ")")
                             End If
                         End If
@@ -358,7 +358,7 @@ Partial Public Class frmClientDORMETOR
                     End If
                     TemplateListBox3.Invalidate()
                 Case "CEMC", "CEAC", "CATC" 'Vyber polozky v editacnim okne bez historie
-                    If p_Typ = "CEMS" Then
+                    If p_Typ = "CEMC" Then
                         TemplateListBox1.DataSource = Nothing
                     End If
                     Novy_Radek = dt_Contacts.NewRow

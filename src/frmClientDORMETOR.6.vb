@@ -309,8 +309,9 @@ Partial Public Class frmClientDORMETOR
                 Else
                     PictureBox2.BorderStyle = BorderStyle.Fixed3D
                     ' A single quote is doubled so it stays inside the RowFilter string literal,
-                    ' for example O'Neil becomes 'O''Neil*'.
-                    Dim Hledany As String = TextBox_Filtr_TelefonniSeznam.Text.Replace("'", "''")
+                    ' for example O'Neil becomes 'O''Neil*', and *, %, [ and ] are bracketed so
+                    ' LIKE takes them as typed: a*b becomes 'a[*]b*'.
+                    Dim Hledany As String = System.Text.RegularExpressions.Regex.Replace(TextBox_Filtr_TelefonniSeznam.Text.Replace("'", "''"), "[*%\[\]]", "[$0]")
                     ' The whole OR chain is wrapped in parentheses so it stays one term when
                     ' Filtr_TelefonniSeznam joins it with the group and type clauses using AND.
                     ' With the anywhere option and "Nov", each field gets LIKE '*Nov*'.

@@ -218,6 +218,8 @@ Partial Public Class frmClientDORMETOR
     End Sub
 
     Private Sub ToolStripMenuItem_HistoryVlastni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_HistoryVlastni.Click
+        ' With no history row selected there is nothing to take over.
+        If TemplateListBox2.SelectedItems.Count = 0 Then Exit Sub
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
         frmEditAddContacts.NewEnable(1) = True
@@ -228,6 +230,7 @@ Partial Public Class frmClientDORMETOR
         frmEditAddContacts.Napln_PolozkyNew(CStr(DRV.Row.ItemArray(5)), CStr(DRV.Row.ItemArray(6)))
     End Sub
     Private Sub ToolStripMenuItem_HistoryCentral_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_HistoryCentral.Click
+        If TemplateListBox2.SelectedItems.Count = 0 Then Exit Sub
         frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = Skupiny
         frmEditAddContacts.Show()
         frmEditAddContacts.NewEnable(0) = True
@@ -299,6 +302,7 @@ Partial Public Class frmClientDORMETOR
     End Sub
 
     Private Sub ToolStripMenuItem_KopirujCislo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_KopirujCislo.Click
+        If TemplateListBox2.SelectedItems.Count = 0 Then Exit Sub
         Dim DRV As System.Data.DataRowView = TemplateListBox2.SelectedItems.Item(0)
         Dim Vstup As String = DRV.Row.ItemArray(6).ToString
         ' Clipboard.SetText rejects an empty string, hence the length check; with nothing to copy,

@@ -17,8 +17,9 @@ Partial Public Class frmClientDORMETOR
                 PictureBox1.BorderStyle = Windows.Forms.BorderStyle.Fixed3D   ' Zapnuti kresleni ramecku
 
                 ' Apostrophes are doubled so the typed text stays inside the quoted literal of the
-                ' RowFilter expression, e.g. O'Neil becomes O''Neil.
-                Dim hledanyText As String = Replace(TextBox_Filtr_Historie.Text, "'", "''")
+                ' RowFilter expression, e.g. O'Neil becomes O''Neil, and *, %, [ and ] are
+                ' bracketed so LIKE takes them as typed, e.g. a*b becomes a[*]b.
+                Dim hledanyText As String = System.Text.RegularExpressions.Regex.Replace(Replace(TextBox_Filtr_Historie.Text, "'", "''"), "[*%\[\]]", "[$0]")
                 ' With the search-anywhere setting on, each pattern is *text*, which matches
                 ' anywhere in the column. With it off, the pattern is text*, which matches only at
                 ' the start of the value.

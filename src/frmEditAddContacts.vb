@@ -313,6 +313,7 @@ Public Class frmEditAddContacts
         For Each polozka In Pole
             If Not polozka Is Nothing Then
                 SplitContainer1.Panel2.Controls.Remove(polozka)
+                polozka.Dispose()
                 polozka = Nothing
             End If
 

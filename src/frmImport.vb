@@ -546,7 +546,8 @@ Public Class frmImport
                 poz = InStr(vh, "=", CompareMethod.Text)
                 If poz <> 0 Then
                     hh = vh.Substring(0, poz - 1)
-                    If InStr(Parametry, Uvozovky & hh & Uvozovky & Oddelovac) = 0 Then
+                    ' The separator in front keeps a key from matching the end of a longer one.
+                    If InStr(Oddelovac & Parametry, Oddelovac & Uvozovky & hh & Uvozovky & Oddelovac) = 0 Then
                         DoplnZahlavi = DoplnZahlavi & Uvozovky & hh & Uvozovky & Oddelovac
                     End If
                 End If

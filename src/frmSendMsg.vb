@@ -1,4 +1,5 @@
 Public Class frmSendMsg
+    ''' <summary>True while a send runs its rounds; Send then stays disabled whatever changes.</summary>
     Private Casovac As Boolean = False
     Private Sub Button_Zrusit_Click(sender As Object, e As EventArgs) Handles Button_Zrusit.Click
         Me.Close()
@@ -18,6 +19,7 @@ Public Class frmSendMsg
             ' cannot start a second send or close the form mid-send.
             Button_Send.Enabled = False
             Button_Zrusit.Enabled = False
+            Casovac = True
             ButText = Button_Send.Text
             Button_Send.Text = ButText & " 1 x"
             Windows.Forms.Application.DoEvents()
@@ -60,6 +62,7 @@ Public Class frmSendMsg
                     Call RozhraniServer.Send(Msg)
                 Next
             End If
+            Casovac = False
             Button_Send.Enabled = True
             Button_Zrusit.Enabled = True
             Button_Send.Text = ButText
@@ -72,7 +75,7 @@ Public Class frmSendMsg
     Private Sub frmSendMsg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any stored value other than "0" keeps the window on top. The default "0" turns it off.
         Me.TopMost = IIf(RegGet("VzdyNaVrchu", "0", "Konstanty") = "0", False, True)
-        Button_Send.Enabled = ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
+        Button_Send.Enabled = Not Casovac And ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
         Call RozhraniServer.Send("POA1")
     End Sub
     Private Sub ButtonOdznac_Click(sender As Object, e As EventArgs) Handles ButtonOdznac.Click
@@ -80,14 +83,14 @@ Public Class frmSendMsg
         For J As Integer = I To CheckedListBox1.Items.Count - 1
             CheckedListBox1.SetItemChecked(J, False)
         Next
-        Button_Send.Enabled = ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
+        Button_Send.Enabled = Not Casovac And ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
     End Sub
 
     Private Sub CheckBoxSort_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxSort.CheckedChanged
         CheckedListBox1.Sorted = CheckBoxSort.Checked
         ' Sorting can be switched on only once, because the checkbox then disables itself.
         CheckBoxSort.Enabled = False
-        Button_Send.Enabled = ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
+        Button_Send.Enabled = Not Casovac And ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
     End Sub
 
     Private Sub ButtonOznac_Click(sender As Object, e As EventArgs) Handles ButtonOznac.Click
@@ -95,18 +98,18 @@ Public Class frmSendMsg
         For J As Integer = I To CheckedListBox1.Items.Count - 1
             CheckedListBox1.SetItemChecked(J, True)
         Next
-        Button_Send.Enabled = ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
+        Button_Send.Enabled = Not Casovac And ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
     End Sub
 
     Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles TextBox1.TextChanged
-        Button_Send.Enabled = ((Len(TextBox1.Text) <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
+        Button_Send.Enabled = Not Casovac And ((Len(TextBox1.Text) <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
     End Sub
 
     Private Sub CheckedListBox1_ItemCheck(sender As Object, e As ItemCheckEventArgs) Handles CheckedListBox1.ItemCheck
         ' ItemCheck fires before the check state changes, so CheckedItems.Count is still the old
         ' count. It is adjusted by one. For example, unchecking the only checked item gives 1 - 1
         ' = 0, which disables Send.
-        Button_Send.Enabled = ((TextBox1.Text.Length <> 0) And _
+        Button_Send.Enabled = Not Casovac And ((TextBox1.Text.Length <> 0) And _
             ((CheckedListBox1.CheckedItems.Count - CInt(IIf(e.CurrentValue = CheckState.Checked, 1, -1))) <> 0))
     End Sub
 End Class

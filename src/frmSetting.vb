@@ -192,6 +192,8 @@ Public Class frmSetting
     '   Kliknutí na tlačíka "Storno"
     '******************************************************************
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonCancel.Click
+        ' The slider changes the main window at once; cancelling puts back the stored value.
+        frmClientDORMETOR.Opacity = IIf((Val(RegGet("Pruhlednost", "100", "Konstanty")) >= 20 And Val(RegGet("Pruhlednost", "100", "Konstanty")) <= 100), Val(RegGet("Pruhlednost", "100", "Konstanty")) / 100, 1)
         Me.Close()
     End Sub
 

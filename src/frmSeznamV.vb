@@ -84,8 +84,8 @@ Public Class frmSeznamV
                     Filter_Vyber = ""
                     TextBox_Filtr_TelefonniSeznam.BackColor = SystemColors.Window
                 Else
-                    ' Typed * or % still act as wildcards.
-                    Dim Hledany As String = TextBox_Filtr_TelefonniSeznam.Text.Replace("'", "''")
+                    ' Typed *, %, [ and ] are bracketed, so LIKE takes them as typed.
+                    Dim Hledany As String = System.Text.RegularExpressions.Regex.Replace(TextBox_Filtr_TelefonniSeznam.Text.Replace("'", "''"), "[*%\[\]]", "[$0]")
                     Filter_Vyber = "( NamePhone LIKE '" & IIf(OdKontakty, "*", "").ToString & Hledany & "*' OR TelephoneNumber LIKE '" & IIf(OdKontakty, "*", "").ToString & Hledany & "*' OR Mobile LIKE '" & IIf(OdKontakty, "*", "").ToString & Hledany & "*' OR HomePhone LIKE '" & IIf(OdKontakty, "*", "").ToString & Hledany & "*' OR Skupina LIKE '" & IIf(OdKontakty, "*", "").ToString & Hledany & "*' OR OtherSearch LIKE '" & IIf(OdKontakty, "*", "").ToString & Hledany & "*' )"
                     TextBox_Filtr_TelefonniSeznam.BackColor = Color.LightPink
                 End If

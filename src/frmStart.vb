@@ -20,8 +20,9 @@ Public Class frmStart
             End If
         ElseIf ExitAll = 2 Then
             Me.Close_ALL()
-            ' Reset to 0 so the next tick reopens the main window.
-            ExitAll = 0
+            ' Reset to 0 so the next tick reopens the main window. A form still open (a modal
+            ' dialog ends only after this tick) keeps 2, so the next tick closes again.
+            ExitAll = IIf(My.Application.OpenForms.Count = 1, 0, 2)
         ElseIf ExitAll = 1 Then
             End
         End If
@@ -44,13 +45,14 @@ Public Class frmStart
     Private Sub Close_ALL()
         Dim f As Form
         Dim n As Integer = 0
-        ' Closed forms leave OpenForms, so n advances only past this form.
-        Do Until My.Application.OpenForms.Count = 1
+        ' Closed forms leave OpenForms, so n advances only past a form still listed after the
+        ' close: this one, a modal dialog, or one that cancelled its closing.
+        Do Until My.Application.OpenForms.Count = n
             f = My.Application.OpenForms.Item(n)
             If f.Name <> Me.Name Then
                 f.Close()
-            Else : n = n + 1
             End If
+            If n < My.Application.OpenForms.Count AndAlso My.Application.OpenForms.Item(n) Is f Then n = n + 1
         Loop
     End Sub
 

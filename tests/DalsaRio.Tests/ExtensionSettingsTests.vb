@@ -101,6 +101,7 @@ Public Class ExtensionSettingsTests
     Public Sub MessageGoesOnceOrRepeatedToTheMarkedExtensions()
         Klient.Start()
         Using Eva As New Telefon("svoboda", "heslo2")
+            Dim Behem As Boolean = False
             Dim Odeslat = Sub(Text As String, Opakovat As Boolean)
                               Ui.Run(Sub() DalsaRio.My.MyProject.Forms.frmSendMsg.CheckedListBox1.Items.Clear())
                               Ui.Modal(Sub() Okno.OdeslatZprávuToolStripMenuItem.PerformClick(), Dialog(Of frmSendMsg)(
@@ -120,6 +121,12 @@ Public Class ExtensionSettingsTests
                                       d.TextBox1.Text = Text
                                       d.RadioButton1.Checked = Not Opakovat
                                       d.RadioButton2.Checked = Opakovat
+                                      ' Mid-send, ticking and unticking another extension leaves Send disabled.
+                                      d.BeginInvoke(Sub()
+                                                        d.CheckedListBox1.SetItemChecked(If(Eva202 = 0, 1, 0), True)
+                                                        d.CheckedListBox1.SetItemChecked(If(Eva202 = 0, 1, 0), False)
+                                                        Behem = Behem Or d.Button_Send.Enabled
+                                                    End Sub)
                                       d.Button_Send.PerformClick()
                                   End Sub, Function(d) d.CheckedListBox1.Items.Count >= 3)) ' once POA2 is here
                           End Sub
@@ -128,6 +135,7 @@ Public Class ExtensionSettingsTests
             Assert.EndsWith("(201): Porada v 10" & vbTab, Eva.Cekej("DISC"))
             Assert.EndsWith("(201): Porada zrušena" & vbTab, Eva.Cekej("DISC"))
             Assert.EndsWith("(201): Porada zrušena" & vbTab, Eva.Cekej("DISC"))
+            Assert.False(Behem)
             Eva.Posli("POZ1201" & vbTab & "Rozumím" & vbTab & "0" & vbTab & "1")
             Ui.WaitFor(Function() Okno.UserDisplay.DisplayText.EndsWith("(202): Rozumím"), 10, "the answer on the display")
         End Using

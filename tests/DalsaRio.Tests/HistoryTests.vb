@@ -40,6 +40,9 @@ Public Class HistoryTests
                        Okno.TextBox_Filtr_Historie.Text = "ková"
                        Assert.NotEmpty(Okno.DataH)
                        Assert.All(Okno.DataH.Cast(Of DataRowView), Sub(r) Assert.Contains("ková", (r("NamePhone").ToString & r("OtherSearch").ToString).ToLower))
+                       ' Wildcard and bracket characters are searched for as typed.
+                       Okno.TextBox_Filtr_Historie.Text = "0241*5["
+                       Assert.Empty(Okno.DataH)
                        Vyvolej(Okno.PictureBox1, "OnClick", EventArgs.Empty)
                        Assert.Equal(Okno.dt_History.Rows.Count, Okno.DataH.Count)
                        ' The sort menu: by number, then the other way round.
@@ -51,6 +54,12 @@ Public Class HistoryTests
                            Assert.Equal(Serazene, Cisla)
                            Okno.ToolStripMenuItemHistSesVzes.PerformClick()
                        Next
+                       ' With no entry selected the entry items do nothing.
+                       Clipboard.SetText("-")
+                       Okno.TemplateListBox2.ClearSelected()
+                       Okno.ToolStripMenuItem_KopirujCislo.PerformClick()
+                       Okno.ToolStripMenuItem_HistoryVlastni.PerformClick()
+                       Assert.Equal("-", Clipboard.GetText())
                        Klikni(Okno.TemplateListBox2, Radek(Okno.TemplateListBox2, "TelephoneNumber", "0241555666"), "TB_Datum")
                        Okno.ToolStripMenuItem_KopirujCislo.PerformClick()
                        Assert.Equal("0241555666", Clipboard.GetText())

@@ -3,15 +3,22 @@ Imports DalsaRio
 Public Class LanguageTests
     ''' <summary>
     ''' Chooses a language in Nástroje → Jazyk; frmStart closes the main window and opens a new
-    ''' one, which reads the stored choice; waits until it shows the given state text.
+    ''' one, which reads the stored choice; waits until it shows the given state text. With
+    ''' Presmerovani, the forwarding dialog is opened at once and left open: the switch closes it.
     ''' </summary>
-    Private Sub Prepni(ByVal Volba As Func(Of frmLanguage, RadioButton), ByVal Stav As String)
+    Private Sub Prepni(ByVal Volba As Func(Of frmLanguage, RadioButton), ByVal Stav As String, Optional ByVal Presmerovani As Boolean = False)
         Dim Stare As frmClientDORMETOR = Ui.Get(Function() Okno)
-        Ui.Modal(Sub() Stare.JazykToolStripMenuItem.PerformClick(),
-                 Sub(f)
-                     Volba(CType(f, frmLanguage)).Checked = True
-                     CType(f, frmLanguage).Button_OK.PerformClick()
-                 End Sub)
+        Dim Prepnuti = Threading.Tasks.Task.Run(
+            Sub() Ui.Modal(Sub()
+                               Stare.JazykToolStripMenuItem.PerformClick()
+                               If Presmerovani Then Stare.PřesměrováníHovorůToolStripMenuItem.PerformClick()
+                           End Sub,
+                           Sub(f)
+                               If Not TypeOf f Is frmLanguage Then Exit Sub
+                               Volba(CType(f, frmLanguage)).Checked = True
+                               CType(f, frmLanguage).Button_OK.PerformClick()
+                           End Sub))
+        Assert.True(Prepnuti.Wait(30000), "the switch to end")
         Ui.WaitFor(Function() Application.OpenForms.OfType(Of frmClientDORMETOR).Any(Function(o) o IsNot Stare AndAlso o.Visible) AndAlso
                        Okno.ToolStripStatusTelefon.Text = Stav, 30, "the main window to come back logged in: " & Stav)
     End Sub
@@ -20,7 +27,7 @@ Public Class LanguageTests
     Public Sub EnglishIsChosenRememberedAndCzechComesBack()
         Klient.Start()
         Try
-            Prepni(Function(d) d.radEn, "State: idle")
+            Prepni(Function(d) d.radEn, "State: idle", True)
             Ui.WaitFor(Function() Okno.TabControl1.TabPages("TabPage1").ToolTipText.StartsWith("Contact list:"), 10, "the contacts")
             Ui.Run(Sub()
                        Assert.Equal("&Tools", Okno.NastrojeToolStripMenuItem.Text)

@@ -32,7 +32,19 @@ Public Class PhoneBookTests
                        RegSet("HledejOdKontakty", "1", "Konstanty")
                        Okno.TextBox_Filtr_TelefonniSeznam.Text = "Svob"
                        Assert.Equal({"Eva Svobodová", "Eva Svobodová"}, Pole("NamePhone"))
+                       ' Wildcard and bracket characters are searched for as typed.
+                       Okno.TextBox_Filtr_TelefonniSeznam.Text = "a*b["
+                       Assert.Empty(Pole("NamePhone"))
                        Okno.TextBox_Filtr_TelefonniSeznam.Text = ""
+                       ' With no row selected, a left click below the last row and the row keys do nothing.
+                       Okno.TemplateListBox1.ClearSelected()
+                       Dim Pod As New MouseEventArgs(MouseButtons.Left, 1, 5, Okno.TemplateListBox1.GetItemRectangle(Okno.TemplateListBox1.Items.Count - 1).Bottom + 5, 0)
+                       Vyvolej(Okno.TemplateListBox1, "OnMouseDown", Pod)
+                       Vyvolej(Okno.TemplateListBox1, "OnMouseUp", Pod)
+                       For Each Klavesa In {Keys.Left, Keys.Right, Keys.Tab}
+                           GetType(TemplateListBox).GetMethod("ProcessCmdKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Okno.TemplateListBox1, {New Message(), Klavesa})
+                       Next
+                       Assert.Equal(-1, Okno.TemplateListBox1.SelectedIndex)
                        ' Type menu: the own book off, back on, then the central off and back on.
                        Okno.ToolStripMenuItemKontaktVlastni.PerformClick()
                        Assert.All(Pole("Typ"), Sub(t) Assert.Equal("0", t))
@@ -275,13 +287,14 @@ Public Class PhoneBookTests
         Dim Adresar = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)).FullName
         Try
             ' A CSV export with a header row of field names, commas and quotes, into the own book: a
-            ' quoted comma, a contact already there, and a row with a field too many.
+            ' quoted comma, a contact already there, and a row with a field too many. Mail is the
+            ' ending of E-mail.
             Dim Csv = IO.Path.Combine(Adresar, "kontakty.csv")
-            IO.File.WriteAllLines(Csv, {"""Skupina"",""Jméno"",""Telefon"",""Mobil"",""Domů"",""E-mail""",
-                                        """Import"",""Importovaný, Jan"",""0602000001"","""","""",""jan@test.cz""",
-                                        "Import,Chybný,0602000009,,,,navíc",
-                                        """Osobní"",""MUDr. Hájek"",""0224333444"","""","""",""""",
-                                        """Import"",""Importovaná Eva"",""0602000002"",""0777000002"","""","""""}, Text.Encoding.Default)
+            IO.File.WriteAllLines(Csv, {"""Skupina"",""Jméno"",""Telefon"",""Mobil"",""Domů"",""E-mail"",""Mail""",
+                                        """Import"",""Importovaný, Jan"",""0602000001"","""","""",""jan@test.cz"",""""",
+                                        "Import,Chybný,0602000009,,,,,navíc",
+                                        """Osobní"",""MUDr. Hájek"",""0224333444"","""","""","""",""""",
+                                        """Import"",""Importovaná Eva"",""0602000002"",""0777000002"","""","""",""eva@test.cz"""}, Text.Encoding.Default)
             Dim Hlasky = Soubor(Function() Import.CmdOutlook, Csv, 0, False, True)
             Assert.Contains("Chybný,0602000009", Hlasky)
             Assert.Contains("Zpracováno řádků: 4 " & vbCrLf & "Nově přidáno: 2 " & vbCrLf & "Již v seznamu: 1 " & vbCrLf & "Chybných řádků: 1", Hlasky)
@@ -303,10 +316,16 @@ Public Class PhoneBookTests
                 Assert.Contains({"""Import"",""Importovaný, Jan"",""0602000001"","""","""",", "Import;Importovaný DSW;0602000003;;;", ""}(k), String.Join(vbLf, Radky))
             Next
             Assert.Contains("""jan@test.cz""", IO.File.ReadAllText(IO.Path.Combine(Adresar, "export0.csv"), Text.Encoding.Default))
+            ' Without quotes, a key that ends another one still gets its column.
+            Soubor(Function() Import.Export, IO.Path.Combine(Adresar, "bez.csv"), 0, False, False)
+            Dim Bez = IO.File.ReadAllLines(IO.Path.Combine(Adresar, "bez.csv"), Text.Encoding.Default)
+            Assert.Contains(",E-mail,", Bez(0))
+            Assert.Contains(",Mail,", Bez(0))
+            Assert.Contains("eva@test.cz", Bez.Single(Function(r) r.Contains("Importovaná Eva")))
             ' The stand-in has them after a new log-in.
             Klient.Prihlas("novak", "heslo1")
             Knihy()
-            Assert.Equal({"1|0602000001|E-mail=jan@test.cz", "1|0602000002|", "0|0602000003|Poznámka=z DSW"},
+            Assert.Equal({"1|0602000001|E-mail=jan@test.cz", "1|0602000002|Mail=eva@test.cz", "0|0602000003|Poznámka=z DSW"},
                          Ui.Get(Function() {"Importovaný, Jan", "Importovaná Eva", "Importovaný DSW"}.Select(Function(j) String.Join("|", Kontakt(j)("Typ"), Kontakt(j)("TelephoneNumber"), Kontakt(j)("Other"))).ToArray))
         Finally
             IO.Directory.Delete(Adresar, True)
@@ -349,10 +368,12 @@ Public Class PhoneBookTests
                     CekejStav(2)
                     Dim Pred = Ui.Get(Function() Okno.dt_History.Rows.Count)
                     ' Hovor > Pridrzet: the picker filtered by text and group, a contact's telephone icon, OK.
-                    Dim Nabidka As String() = Nothing, Vybrano As String = ""
+                    Dim Nabidka As String() = Nothing, Vybrano As String = "", Hvezda As Integer = -1
                     Ui.Modal(Sub() Okno.ToolStripMenuItem_PridrzetHovor.PerformClick(),
                              Sub(f)
                                  Dim Seznam = CType(f, frmSeznamV)
+                                 Seznam.TextBox_Filtr_TelefonniSeznam.Text = "0*["
+                                 Hvezda = Seznam.TemplateListBox1.Items.Count
                                  Seznam.TextBox_Filtr_TelefonniSeznam.Text = "0"
                                  Seznam.ComboBox_VyberSkupiny.SelectedItem = "Dodavatelé"
                                  Nabidka = Seznam.TemplateListBox1.Items.Cast(Of DataRowView).Select(Function(r) r("NamePhone").ToString).OrderBy(Function(j) j).ToArray
@@ -361,6 +382,8 @@ Public Class PhoneBookTests
                                  Seznam.Button1.PerformClick()
                              End Sub)
                     Assert.Equal({"Autoservis Kovář", "Tiskárna Merkur"}, Nabidka)
+                    ' Wildcard and bracket characters are searched for as typed.
+                    Assert.Equal(0, Hvezda)
                     Assert.Equal("0241555666", Vybrano)
                     ' Eva waits on hold while the number rings back, then talks.
                     Ui.WaitFor(Function() RozhraniServer.IsInPridrzeni() = "202", 10, "the held call")
