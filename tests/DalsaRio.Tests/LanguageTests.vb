@@ -31,6 +31,8 @@ Public Class LanguageTests
             Ui.WaitFor(Function() Okno.TabControl1.TabPages("TabPage1").ToolTipText.StartsWith("Contact list:"), 10, "the contacts")
             Ui.Run(Sub()
                        Assert.Equal("&Tools", Okno.NastrojeToolStripMenuItem.Text)
+                       ' The new window's keypad shows its images before the pointer has been over it.
+                       Assert.NotNull(Okno.Key1.BackgroundImage)
                        Assert.Equal("en-US", RegGet("Language", "", "Konstanty"))
                    End Sub)
         Finally
