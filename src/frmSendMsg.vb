@@ -75,7 +75,7 @@ Public Class frmSendMsg
     Private Sub frmSendMsg_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Any stored value other than "0" keeps the window on top. The default "0" turns it off.
         Me.TopMost = IIf(RegGet("VzdyNaVrchu", "0", "Konstanty") = "0", False, True)
-        Button_Send.Enabled = Not Casovac And ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
+        Button_Send.Enabled = ((TextBox1.Text.Length <> 0) And (CheckedListBox1.CheckedItems.Count <> 0))
         Call RozhraniServer.Send("POA1")
     End Sub
     Private Sub ButtonOdznac_Click(sender As Object, e As EventArgs) Handles ButtonOdznac.Click
