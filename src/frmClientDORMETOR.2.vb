@@ -29,11 +29,11 @@ Partial Public Class frmClientDORMETOR
                 Case "100"          'přiklad pro clipboard
                     Dim ClSec As ClSCopy
                     Dim iData As IDataObject
-                    Dim Formattt, objj As Object
-                    Dim objjx As String
+                    Dim PuvodniData As Object
+                    Dim PuvodniFormat As String
 
-                    objjx = ""
-                    objj = Nothing
+                    PuvodniFormat = ""
+                    PuvodniData = Nothing
 
                     ' An empty clipboard gives Nothing under Mono, an empty data object on Windows.
                     iData = If(Clipboard.GetDataObject, New DataObject)
@@ -41,9 +41,9 @@ Partial Public Class frmClientDORMETOR
                     ' Only the first format of the earlier clipboard content is kept, so other
                     ' formats it held are lost if it is restored.
                     If iData.GetFormats.Count <> 0 Then
-                        objjx = iData.GetFormats(True)(0)
-                        If iData.GetDataPresent(objjx) Then
-                            objj = iData.GetData(objjx)
+                        PuvodniFormat = iData.GetFormats(True)(0)
+                        If iData.GetDataPresent(PuvodniFormat) Then
+                            PuvodniData = iData.GetData(PuvodniFormat)
                         End If
                     End If
 
@@ -58,10 +58,8 @@ Partial Public Class frmClientDORMETOR
                     ' The earlier content is restored only when the clipboard held something
                     ' before and RegGet for "Clipboard" returns anything other than "0".
                     If iData.GetFormats.Count <> 0 Then
-                        Dim jjj As Boolean
-                        jjj = IIf(RegGet("Clipboard", "0", "Konstanty") = "0", False, True)
-                        If jjj = True Then
-                            Clipboard.SetData(objjx, objj)
+                        If RegGet("Clipboard", "0", "Konstanty") <> "0" Then
+                            Clipboard.SetData(PuvodniFormat, PuvodniData)
                         End If
                         iData = Nothing
                     End If
@@ -77,21 +75,18 @@ Partial Public Class frmClientDORMETOR
 
     Friend Sub RegisterKeyClipboard()
         Dim WriteKeyShort As Integer
-        Dim registeredKey As Integer
         Dim WriteKeyFlag As Integer
-        Dim registeredKeyFlag As Integer
 
         WriteKeyShort = Val(RegGet("Key", "0", "ShortKey"))
         WriteKeyFlag = Val(RegGet("KeyFlag", "0", "ShortKey"))
         ' A key code of 0, also what Val gives for non-numeric text, means no hotkey, so nothing
         ' is registered.
         If WriteKeyShort <> 0 Then
-            registeredKey = RegisterHotKey(Me.Handle, 100, WriteKeyFlag, WriteKeyShort)
+            RegisterHotKey(Me.Handle, 100, WriteKeyFlag, WriteKeyShort)
         End If
     End Sub
     Friend Sub RegisterKeyShort()
         Dim registeredKeyFlag As Integer
-        Dim registeredKey As Integer
         ' dt_Key must hold at least 12 rows; column 2 is the key code and columns 3 to 6 are the
         ' modifiers.
         For i As Integer = 0 To 11
@@ -100,7 +95,7 @@ Partial Public Class frmClientDORMETOR
             registeredKeyFlag = IIf(CBool(dt_Key.Rows(i)(3)), 1, 0) + IIf(CBool(dt_Key.Rows(i)(4)), 2, 0) + IIf(CBool(dt_Key.Rows(i)(5)), 4, 0) + IIf(CBool(dt_Key.Rows(i)(6)), 8, 0)  'alt 1 ctrl 2 shift 4 win 8
             If WriteKeyShortdt <> 0 Then
                 ' The id 101 + i must stay in step with the row mapping in WndProc.
-                registeredKey = RegisterHotKey(Me.Handle, 101 + i, registeredKeyFlag, WriteKeyShortdt)
+                RegisterHotKey(Me.Handle, 101 + i, registeredKeyFlag, WriteKeyShortdt)
             End If
 
         Next

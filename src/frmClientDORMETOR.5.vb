@@ -1,5 +1,4 @@
 Imports System.Text.RegularExpressions
-Imports DalsaRio.ClientSock
 Partial Public Class frmClientDORMETOR
     Inherits Form
 

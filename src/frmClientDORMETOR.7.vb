@@ -3,7 +3,6 @@ Imports System.Threading
 Imports System.ComponentModel
 Imports System.Globalization
 Imports System.Resources
-Imports DalsaRio.A_DalsaRio.DataSet_DALSARIO
 Partial Public Class frmClientDORMETOR
     Inherits System.Windows.Forms.Form
 #Region "FORM1"
@@ -87,7 +86,7 @@ Partial Public Class frmClientDORMETOR
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
 
         Dim DV2 As System.Data.DataRowView = TemplateListBox1.SelectedItem
-        Dim dr() As System.Data.DataRow, dr2() As System.Data.DataRow
+        Dim dr() As System.Data.DataRow
         Dim i As Integer, j As Integer, vr As Integer = 0
         Dim ii As System.Windows.Forms.ListBox.SelectedObjectCollection = TemplateListBox1.SelectedItems
         Dim Vr2 As System.Data.DataRowView
@@ -213,7 +212,7 @@ Partial Public Class frmClientDORMETOR
         frmForward.ShowDialog()
     End Sub
 
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_CallHledej.Click
+    Private Sub ToolStripMenuItem_CallHledej_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_CallHledej.Click
         frmSearch.Show()
     End Sub
 

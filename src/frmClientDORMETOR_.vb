@@ -526,52 +526,52 @@ Partial Public Class frmClientDORMETOR
 
     End Sub
 
-    Private Sub MyButton3_Click(sender As Object, e As EventArgs) Handles Key4.Click
+    Private Sub Key4_Click(sender As Object, e As EventArgs) Handles Key4.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "4"
 
     End Sub
 
-    Private Sub MyButton8_Click(sender As Object, e As EventArgs) Handles Key5.Click
+    Private Sub Key5_Click(sender As Object, e As EventArgs) Handles Key5.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "5"
 
     End Sub
 
-    Private Sub MyButton7_Click(sender As Object, e As EventArgs) Handles Key6.Click
+    Private Sub Key6_Click(sender As Object, e As EventArgs) Handles Key6.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "6"
 
     End Sub
 
-    Private Sub MyButton5_Click(sender As Object, e As EventArgs) Handles Key7.Click
+    Private Sub Key7_Click(sender As Object, e As EventArgs) Handles Key7.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "7"
 
     End Sub
 
-    Private Sub MyButton11_Click(sender As Object, e As EventArgs) Handles Key8.Click
+    Private Sub Key8_Click(sender As Object, e As EventArgs) Handles Key8.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "8"
 
     End Sub
 
-    Private Sub MyButton9_Click(sender As Object, e As EventArgs) Handles Key9.Click
+    Private Sub Key9_Click(sender As Object, e As EventArgs) Handles Key9.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "9"
 
     End Sub
 
-    Private Sub MyButton13_Click(sender As Object, e As EventArgs) Handles KeyHvezda.Click
+    Private Sub KeyHvezda_Click(sender As Object, e As EventArgs) Handles KeyHvezda.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "*"
 
     End Sub
 
-    Private Sub MyButton2_Click(sender As Object, e As EventArgs) Handles Key0.Click
+    Private Sub Key0_Click(sender As Object, e As EventArgs) Handles Key0.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "0"
 
     End Sub
 
-    Private Sub MyButton10_Click(sender As Object, e As EventArgs) Handles KeyKrizek.Click
+    Private Sub KeyKrizek_Click(sender As Object, e As EventArgs) Handles KeyKrizek.Click
         UserDisplay.VytocitCislo = UserDisplay.VytocitCislo + "#"
 
     End Sub
 
-    Private Sub MyButton12_Click(sender As Object, e As EventArgs) Handles KeyBackspace.Click
+    Private Sub KeyBackspace_Click(sender As Object, e As EventArgs) Handles KeyBackspace.Click
         ' An empty number is left as it is. Otherwise the last character is dropped, e.g. "123"
         ' becomes "12".
         If Len(UserDisplay.VytocitCislo) Then
