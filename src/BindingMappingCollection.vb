@@ -6,10 +6,8 @@ Public Class BindingMappingCollection
     Inherits System.Collections.CollectionBase
 
     Public Sub Add(ByVal BindingControl As System.Windows.Forms.Control, ByVal NomPropriete As String, ByVal NomItemSource As String)
-        Dim item As BindingMappingItem
-        item = New BindingMappingItem(BindingControl, NomPropriete, NomItemSource)
         ' This calls the overridable Add, so a subclass override also sees items built here.
-        Add(item)
+        Add(New BindingMappingItem(BindingControl, NomPropriete, NomItemSource))
     End Sub
 
     ' Add a new item to the BindingMapping item collection:

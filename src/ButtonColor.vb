@@ -7,8 +7,7 @@ Public Class ButtonColor
         MyBase.OnPaint(pevent)
         Dim br As LinearGradientBrush
         Dim clrColor1 As Color = Color.FromArgb(150, Color.AliceBlue)
-        Dim clrColor2 As Color = Color.FromArgb(150, Color.CornflowerBlue)
-        clrColor2 = Color.FromArgb(150, Color.DodgerBlue)
+        Dim clrColor2 As Color = Color.FromArgb(150, Color.DodgerBlue)
         ' Alpha 150 of 255 leaves the base drawing, text included, partly visible under this
         ' left-to-right overlay.
         br = New LinearGradientBrush(Me.ClientRectangle, clrColor1, clrColor2, LinearGradientMode.Horizontal)

@@ -12,15 +12,15 @@ Public Class ItemHeightChangedEventArgs
     ''' </summary>
     Public ReadOnly Index As Integer
     ''' <summary>
-    ''' the new collapsed state
+    ''' the new expanded state
     ''' </summary>
-    Public ReadOnly IsCollapsed As Boolean
+    Public ReadOnly IsExpanded As Boolean
     ''' <summary>
     ''' Creates a new ItemHeightChangedEventArgs instance
     ''' </summary>
-    Sub New(ByVal pIndex As Integer, ByVal pIsCollapsed As Boolean)
+    Sub New(ByVal pIndex As Integer, ByVal pIsExpanded As Boolean)
         ' The fields are ReadOnly, so handlers cannot change the values that later handlers see.
         Me.Index = pIndex
-        Me.IsCollapsed = pIsCollapsed
+        Me.IsExpanded = pIsExpanded
     End Sub
 End Class

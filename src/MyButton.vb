@@ -12,8 +12,6 @@ Public Class MyButton
     ''' instead of always Up.
     ''' </summary>
     Dim Image_Akt As Image = Nothing
-    Dim Gradient_Color1 As System.Drawing.Color
-    Dim Gradient_Color2 As System.Drawing.Color
     Dim TooltipTextT As String
 
     Protected Overrides Sub OnEnabledChanged(ByVal e As System.EventArgs)

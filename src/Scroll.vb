@@ -32,7 +32,6 @@ Module Scroll
 	End Enum
 	
 	
-	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
 	Friend Function GetScrollBarPos(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
 		
 		Dim result As Integer
@@ -53,7 +52,6 @@ Module Scroll
 
 	End Function
 	
-	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
 	Friend Function GetScrollBarMin(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
 		
 		Dim result As Integer
@@ -74,7 +72,6 @@ Module Scroll
 		
 	End Function
 	
-	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
 	Friend Function GetScrollBarMax(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
 		
 		Dim result As Integer
@@ -95,7 +92,6 @@ Module Scroll
 		
 	End Function
 	
-	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
 	Friend Function GetScrollBarPage(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
 		
 		Dim result As Integer
@@ -116,7 +112,6 @@ Module Scroll
 		
 	End Function
 	
-	'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
 	Friend Function GetScrollBarTrackPos(ByVal hWnd As IntPtr, ByVal fnBar As Integer) As Integer
 		
 		Dim result As Integer

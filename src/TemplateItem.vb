@@ -97,8 +97,7 @@ Public Class TemplateItem : Inherits System.Windows.Forms.UserControl
     Private Function GetField(ByVal obj As Object, ByVal FieldName As String) As String
         If TypeOf (obj) Is System.Data.DataRowView Then
             Dim Row As System.Data.DataRowView = CType(obj, System.Data.DataRowView)
-            Dim val As String = Row(FieldName).ToString
-            Return val
+            Return Row(FieldName).ToString
         ElseIf TypeOf (obj) Is System.ValueType AndAlso obj.GetType.IsPrimitive Then
             Return obj.ToString()
         ElseIf TypeOf (obj) Is String Then

@@ -188,8 +188,7 @@ Public Class TemplateListBox
             mExpandableNonExpandableItems.TrimToSize()
         End If
 
-        Dim Rect As Rectangle = GetItemRectangle(Index)
-        Me.Invalidate(Rect)
+        Me.Invalidate(GetItemRectangle(Index))
     End Sub
 
     Public Function GetItemExpanded(ByVal Index As Integer) As Boolean
@@ -423,16 +422,16 @@ Public Class TemplateListBox
             If mTemplItemName.Trim.Length Then
                 ' FullName has the form "MyApp, Version=..., Culture=..., PublicKeyToken=...". The
                 ' part before the first comma is the simple name.
-                Dim templItemName As String = System.Reflection.Assembly.GetEntryAssembly().FullName
+                Dim assemblyName As String = System.Reflection.Assembly.GetEntryAssembly().FullName
                 Dim Index As Integer
 
-                Index = templItemName.IndexOf(",")
-                templItemName = templItemName.Substring(0, Index)
+                Index = assemblyName.IndexOf(",")
+                assemblyName = assemblyName.Substring(0, Index)
 
                 ' For simple name MyApp and template CallSA this gives "MyApp.CallSA, MyApp". The
                 ' template class must therefore live in the entry assembly, under a namespace
                 ' equal to its simple name.
-                Dim ItemName As String = templItemName & "." & mTemplItemName & ", " & templItemName
+                Dim ItemName As String = assemblyName & "." & mTemplItemName & ", " & assemblyName
 
                 ' throwOnError is True, so an unknown template name throws TypeLoadException out
                 ' of the TemplateItemName setter. ignoreCase is True, so the name's case may
@@ -777,20 +776,19 @@ Public Class TemplateListBox
                 ' Segments equal to the filter, ignoring case, are drawn red in a regular font.
                 ' The others keep the control font, underlined for links. fle is the running x
                 ' offset.
-                For Each strNameIP As String In rez
-                    TargetGraphics.DrawString(strNameIP,
-                                              IIf(strNameIP.ToLower = text.ToLower, fontNormal, IIf(TypeOf Ctrl Is LinkLabel, fontLink, Ctrl.Font)),
-                                              IIf(strNameIP.ToLower = text.ToLower, Brushes.Red, textBrush),
+                For Each segment As String In rez
+                    TargetGraphics.DrawString(segment,
+                                              IIf(segment.ToLower = text.ToLower, fontNormal, IIf(TypeOf Ctrl Is LinkLabel, fontLink, Ctrl.Font)),
+                                              IIf(segment.ToLower = text.ToLower, Brushes.Red, textBrush),
                                               TargetRect.X + fle,
                                               TargetRect.Y)
-                    Dim size2 As SizeF = TargetGraphics.MeasureString(strNameIP, IIf(strNameIP.ToLower = text.ToLower, fontNormal, Ctrl.Font))
-                    x = Len(strNameIP)
+                    Dim size2 As SizeF = TargetGraphics.MeasureString(segment, IIf(segment.ToLower = text.ToLower, fontNormal, Ctrl.Font))
                     fle = fle + size2.Width
-                    If Len(strNameIP) <> 0 Then
+                    If Len(segment) <> 0 Then
                         ' A segment that does not end in a space has one space width taken back
                         ' from the advance, so the next segment starts closer to it.
-                        If strNameIP.Substring(Len(strNameIP) - 1, 1) <> " " Then
-                            fle = fle - TargetGraphics.MeasureString(" ", IIf(strNameIP.ToLower = text.ToLower, fontNormal, Ctrl.Font)).Width
+                        If segment.Substring(Len(segment) - 1, 1) <> " " Then
+                            fle = fle - TargetGraphics.MeasureString(" ", IIf(segment.ToLower = text.ToLower, fontNormal, Ctrl.Font)).Width
                         End If
                     End If
                 Next
@@ -817,15 +815,15 @@ Public Class TemplateListBox
 
             Dim ItemName As String
 
-            Dim templItemName As String = System.Reflection.Assembly.GetEntryAssembly().FullName
+            Dim assemblyName As String = System.Reflection.Assembly.GetEntryAssembly().FullName
             Dim Index As Integer
 
-            Index = templItemName.IndexOf(",")
-            templItemName = templItemName.Substring(0, Index)
+            Index = assemblyName.IndexOf(",")
+            assemblyName = assemblyName.Substring(0, Index)
 
             ' This builds the same type name as GetUserControlItem: "<entry assembly simple
             ' name>.<template name>, <simple name>".
-            ItemName = templItemName & "." & mTemplItemName & ", " & templItemName
+            ItemName = assemblyName & "." & mTemplItemName & ", " & assemblyName
 
             Dim templItemType As Type = Type.GetType(ItemName, True, True)
             Dim ClickMethod As System.Reflection.MethodInfo
@@ -884,8 +882,7 @@ Public Class TemplateListBox
                     ClickMethod.Invoke(Ctrl, MethodArgs)
 
                     'ziskam rectangle polozky
-                    Dim Rect As Rectangle = GetItemRectangle(mLastSelectedIndex)
-                    Me.Invalidate(Rect)
+                    Me.Invalidate(GetItemRectangle(mLastSelectedIndex))
                 End If
             End If
         End If
@@ -901,13 +898,13 @@ Public Class TemplateListBox
 
             Dim ItemName As String
 
-            Dim templItemName As String = System.Reflection.Assembly.GetEntryAssembly().FullName
+            Dim assemblyName As String = System.Reflection.Assembly.GetEntryAssembly().FullName
             Dim Index As Integer
 
-            Index = templItemName.IndexOf(",")
-            templItemName = templItemName.Substring(0, Index)
+            Index = assemblyName.IndexOf(",")
+            assemblyName = assemblyName.Substring(0, Index)
 
-            ItemName = templItemName & "." & mTemplItemName & ", " & templItemName
+            ItemName = assemblyName & "." & mTemplItemName & ", " & assemblyName
 
             Dim templItemType As Type = Type.GetType(ItemName, True, True)
             Dim ClickMethod As System.Reflection.MethodInfo
@@ -961,8 +958,7 @@ Public Class TemplateListBox
                     ClickMethod.Invoke(Ctrl, MethodArgs)
 
                     'ziskam rectangle polozky
-                    Dim Rect As Rectangle = GetItemRectangle(mLastSelectedIndex)
-                    Me.Invalidate(Rect)
+                    Me.Invalidate(GetItemRectangle(mLastSelectedIndex))
                 End If
             End If
         End If
@@ -1054,9 +1050,7 @@ Public Class TemplateListBox
                     ' The separator line spans the template width, not the row width.
                     Dim point2 As New Point(rect.X + mTemplItem.Width, _
                                             rect.Bottom - 1)
-                    Dim pen As Pen = Pens.Black
-
-                    e.Graphics.DrawLine(pen, point1, point2)
+                    e.Graphics.DrawLine(Pens.Black, point1, point2)
 
                     mTemplItem.BackColor = color
 
@@ -1116,9 +1110,8 @@ Public Class TemplateListBox
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
         Dim Rect As Rectangle
-        Dim flagCtrl As Control
-        Dim flagIndex As Integer
-        Dim Flag As Boolean = False
+        Dim ctrl As Control
+        Dim scrollPos As Integer
 
         ' The base selects the row under the pointer first, as Windows does before OnMouseDown.
         MyBase.OnMouseDown(e)
@@ -1128,7 +1121,7 @@ Public Class TemplateListBox
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
                 ' The scroll offset is subtracted from X only, so template control bounds line up
                 ' with the scrolled row. The other mouse handlers follow the same pattern.
-                flagIndex = Scroll.GetScrollBarPos(Me.Handle, 0)
+                scrollPos = Scroll.GetScrollBarPos(Me.Handle, Scroll.ScrollBarDirection.SB_HORZ)
 
                 If e.X >= Rect.X _
                     AndAlso e.X <= Rect.X + Rect.Width _
@@ -1137,29 +1130,29 @@ Public Class TemplateListBox
 
                     ' The bounds tests are inclusive, so on a shared edge the first control in
                     ' Controls order wins.
-                    For Each flagCtrl In mTemplItem.Controls
+                    For Each ctrl In mTemplItem.Controls
                         If e.X >= Rect.X _
-                            + flagCtrl.Bounds.X - flagIndex _
+                            + ctrl.Bounds.X - scrollPos _
                             AndAlso e.X <= Rect.X _
-                            + flagCtrl.Bounds.X + flagCtrl.Bounds.Width - flagIndex Then
+                            + ctrl.Bounds.X + ctrl.Bounds.Width - scrollPos Then
 
                             If e.Y >= Rect.Y _
-                                + flagCtrl.Bounds.Y _
+                                + ctrl.Bounds.Y _
                                 AndAlso e.Y <= Rect.Y _
-                                + flagCtrl.Bounds.Y + flagCtrl.Bounds.Height Then
+                                + ctrl.Bounds.Y + ctrl.Bounds.Height Then
 
-                                If GetControlEnabled(SelectedIndex, flagCtrl.Name) Then
-                                    If TypeOf flagCtrl Is Button Then
+                                If GetControlEnabled(SelectedIndex, ctrl.Name) Then
+                                    If TypeOf ctrl Is Button Then
                                         ' A button looks pressed by switching to Flat and being
                                         ' repainted at once. OnMouseUp switches it back to
                                         ' Standard.
-                                        CType(flagCtrl, Button).FlatStyle = FlatStyle.Flat
-                                        Dim rect2 As New Rectangle(Rect.X + flagCtrl.Bounds.X - flagIndex, _
-                                                                    Rect.Y + flagCtrl.Bounds.Y, _
-                                                                    flagCtrl.Width, _
-                                                                    flagCtrl.Height)
+                                        CType(ctrl, Button).FlatStyle = FlatStyle.Flat
+                                        Dim rect2 As New Rectangle(Rect.X + ctrl.Bounds.X - scrollPos, _
+                                                                    Rect.Y + ctrl.Bounds.Y, _
+                                                                    ctrl.Width, _
+                                                                    ctrl.Height)
                                         Using g As Graphics = Me.CreateGraphics()
-                                            PaintControl(flagCtrl, g, rect2)
+                                            PaintControl(ctrl, g, rect2)
                                         End Using
                                     End If
 
@@ -1174,8 +1167,6 @@ Public Class TemplateListBox
                 ' With no row selected (Mono drops the selection when the bound list changes) Rect2
                 ' stays empty, so only the entries that need no row are shown.
                 If Me.SelectedIndex >= 0 Then Rect2 = GetItemRectangle(Me.SelectedIndex)
-                Dim flagIndex2 As Integer
-                flagIndex2 = Scroll.GetScrollBarPos(Me.Handle, 0)
 
                 ' Context menus exist only for the UserPolozka and HistoryPolozka templates. This
                 ' tests the template control's Name, not mTemplItemName.
@@ -1188,10 +1179,8 @@ Public Class TemplateListBox
                         AndAlso e.Y <= Rect2.Y + Rect2.Height Then
 
                         frmClientDORMETOR.DeleteToolStripMenuItem.Visible = True
-                        Flag = True
                     Else
                         frmClientDORMETOR.DeleteToolStripMenuItem.Visible = False
-                        Flag = False
                     End If
 
                     frmClientDORMETOR.PridatKontaktToolStripMenuItem.Enabled = Pravo_VlastniSeznam
@@ -1231,35 +1220,35 @@ Public Class TemplateListBox
 
     Protected Overrides Sub OnMouseDoubleClick(ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim Rect As Rectangle
-        Dim flagCtrl As Control
-        Dim flagIndex As Integer
+        Dim ctrl As Control
+        Dim scrollPos As Integer
         Dim Flag As Boolean = True
 
         If Items.Count > 0 AndAlso Me.SelectedIndex >= 0 Then
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
-                flagIndex = Scroll.GetScrollBarPos(Me.Handle, 0)
+                scrollPos = Scroll.GetScrollBarPos(Me.Handle, Scroll.ScrollBarDirection.SB_HORZ)
 
                 If e.X >= Rect.X _
                     AndAlso e.X <= Rect.X + Rect.Width _
                     AndAlso e.Y >= Rect.Y _
                     AndAlso e.Y <= Rect.Y + Rect.Height Then
 
-                    For Each flagCtrl In mTemplItem.Controls
+                    For Each ctrl In mTemplItem.Controls
                         If e.X >= Rect.X _
-                            + flagCtrl.Bounds.X - flagIndex _
+                            + ctrl.Bounds.X - scrollPos _
                             AndAlso e.X <= Rect.X _
-                            + flagCtrl.Bounds.X + flagCtrl.Bounds.Width - flagIndex Then
+                            + ctrl.Bounds.X + ctrl.Bounds.Width - scrollPos Then
 
                             If e.Y >= Rect.Y _
-                                + flagCtrl.Bounds.Y _
+                                + ctrl.Bounds.Y _
                                 AndAlso e.Y <= Rect.Y _
-                                + flagCtrl.Bounds.Y + flagCtrl.Bounds.Height Then
+                                + ctrl.Bounds.Y + ctrl.Bounds.Height Then
 
                                 ' A hit on a hidden or disabled control leaves Flag True, so the
                                 ' double-click counts as one on the row itself.
-                                If Not GetControlVisible(SelectedIndex, flagCtrl.Name) _
-                                    OrElse Not GetControlEnabled(SelectedIndex, flagCtrl.Name) Then
+                                If Not GetControlVisible(SelectedIndex, ctrl.Name) _
+                                    OrElse Not GetControlEnabled(SelectedIndex, ctrl.Name) Then
 
                                     Exit For
                                 End If
@@ -1285,14 +1274,14 @@ Public Class TemplateListBox
 
     Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
         Dim Rect As Rectangle
-        Dim flagCtrl As Control
-        Dim flagIndex As Integer
+        Dim ctrl As Control
+        Dim scrollPos As Integer
         Dim Flag As Boolean = True
 
         If Items.Count > 0 AndAlso Me.SelectedIndex >= 0 Then
             If e.Button = System.Windows.Forms.MouseButtons.Left Then
                 Rect = Me.GetItemRectangle(Me.SelectedIndex)
-                flagIndex = Scroll.GetScrollBarPos(Me.Handle, 0)
+                scrollPos = Scroll.GetScrollBarPos(Me.Handle, Scroll.ScrollBarDirection.SB_HORZ)
 
                 ' A left release within the top-left 12 by 12 px of the selected row toggles it.
                 ' For a row at X = 0 and Y = 40, that is X 0 to 12 and Y 40 to 52. The scroll
@@ -1308,35 +1297,35 @@ Public Class TemplateListBox
                     AndAlso e.Y >= Rect.Y _
                     AndAlso e.Y <= Rect.Y + Rect.Height Then
 
-                    For Each flagCtrl In mTemplItem.Controls
+                    For Each ctrl In mTemplItem.Controls
                         If e.X >= Rect.X _
-                            + flagCtrl.Bounds.X - flagIndex _
+                            + ctrl.Bounds.X - scrollPos _
                             AndAlso e.X <= Rect.X _
-                            + flagCtrl.Bounds.X + flagCtrl.Bounds.Width - flagIndex Then
+                            + ctrl.Bounds.X + ctrl.Bounds.Width - scrollPos Then
 
                             If e.Y >= Rect.Y _
-                                + flagCtrl.Bounds.Y _
+                                + ctrl.Bounds.Y _
                                 AndAlso e.Y <= Rect.Y _
-                                + flagCtrl.Bounds.Y + flagCtrl.Bounds.Height Then
+                                + ctrl.Bounds.Y + ctrl.Bounds.Height Then
 
-                                If GetControlVisible(SelectedIndex, flagCtrl.Name) AndAlso _
-                                    GetControlEnabled(SelectedIndex, flagCtrl.Name) Then
+                                If GetControlVisible(SelectedIndex, ctrl.Name) AndAlso _
+                                    GetControlEnabled(SelectedIndex, ctrl.Name) Then
                                     Flag = False
 
-                                    If TypeOf flagCtrl Is Button Then
-                                        CType(flagCtrl, Button).FlatStyle = FlatStyle.Standard
-                                        Dim rect3 As New Rectangle(Rect.X + flagCtrl.Bounds.X - flagIndex, _
-                                                                    Rect.Y + flagCtrl.Bounds.Y, _
-                                                                    flagCtrl.Width, _
-                                                                    flagCtrl.Height)
+                                    If TypeOf ctrl Is Button Then
+                                        CType(ctrl, Button).FlatStyle = FlatStyle.Standard
+                                        Dim rect3 As New Rectangle(Rect.X + ctrl.Bounds.X - scrollPos, _
+                                                                    Rect.Y + ctrl.Bounds.Y, _
+                                                                    ctrl.Width, _
+                                                                    ctrl.Height)
                                         Using g As Graphics = Me.CreateGraphics()
-                                            PaintControl(flagCtrl, g, rect3)
+                                            PaintControl(ctrl, g, rect3)
                                         End Using
                                     End If
 
                                     ' The click fires on mouse up. Mouse down only gives the
                                     ' button its pressed look.
-                                    PerformControlClick(flagCtrl)
+                                    PerformControlClick(ctrl)
 
                                     Exit For
                                 End If
@@ -1366,9 +1355,9 @@ Public Class TemplateListBox
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim Rect As Rectangle
-        Dim flagCtrl As Control
+        Dim ctrl As Control
 
-        Dim flagIndex2 As Integer
+        Dim scrollPos As Integer
         Dim Flag As Boolean
 
         If Items.Count > 0 Then
@@ -1381,42 +1370,42 @@ Public Class TemplateListBox
 
             If cursorIndex >= 0 Then
                 Rect = Me.GetItemRectangle(cursorIndex)
-                flagIndex2 = Scroll.GetScrollBarPos(Me.Handle, 0)
+                scrollPos = Scroll.GetScrollBarPos(Me.Handle, Scroll.ScrollBarDirection.SB_HORZ)
 
                 If e.X >= Rect.X _
                             AndAlso e.X <= Rect.X + Rect.Width _
                             AndAlso e.Y >= Rect.Y _
                             AndAlso e.Y <= Rect.Y + Rect.Height Then
 
-                    For Each flagCtrl In mTemplItem.Controls
+                    For Each ctrl In mTemplItem.Controls
 
                         If e.X >= Rect.X _
-                            + flagCtrl.Bounds.X - flagIndex2 _
+                            + ctrl.Bounds.X - scrollPos _
                             AndAlso e.X <= Rect.X _
-                            + flagCtrl.Bounds.X + flagCtrl.Bounds.Width - flagIndex2 Then
+                            + ctrl.Bounds.X + ctrl.Bounds.Width - scrollPos Then
 
                             If e.Y >= Rect.Y _
-                                + flagCtrl.Bounds.Y _
+                                + ctrl.Bounds.Y _
                                 AndAlso e.Y <= Rect.Y _
-                                + flagCtrl.Bounds.Y + flagCtrl.Bounds.Height Then
+                                + ctrl.Bounds.Y + ctrl.Bounds.Height Then
 
                                 Flag = True
 
-                                If GetControlVisible(cursorIndex, flagCtrl.Name) AndAlso _
-                                                                    GetControlEnabled(cursorIndex, flagCtrl.Name) Then
+                                If GetControlVisible(cursorIndex, ctrl.Name) AndAlso _
+                                                                    GetControlEnabled(cursorIndex, ctrl.Name) Then
                                     ' Links show the hand cursor, except LinkLabelNumber. Picture
                                     ' boxes show it only when they are not status icons and carry
                                     ' a Tag.
-                                    If TypeOf flagCtrl Is LinkLabel AndAlso flagCtrl.Name <> "LinkLabelNumber" Then
+                                    If TypeOf ctrl Is LinkLabel AndAlso ctrl.Name <> "LinkLabelNumber" Then
                                         Me.Cursor = Cursors.Hand
-                                    ElseIf Not TypeOf flagCtrl Is PictureBox _
-                                        OrElse flagCtrl.Name = "PB_Typ" _
-                                        OrElse flagCtrl.Name = "PB_Stav" _
-                                        OrElse flagCtrl.Name = "PB_StatusPob" _
-                                        OrElse flagCtrl.Name = "PB_StatusSA" _
-                                        OrElse flagCtrl.Name = "PB_Call_Typ" _
-                                        OrElse flagCtrl.Name = "PB_History" _
-                                        OrElse Len(flagCtrl.Tag) = 0 Then
+                                    ElseIf Not TypeOf ctrl Is PictureBox _
+                                        OrElse ctrl.Name = "PB_Typ" _
+                                        OrElse ctrl.Name = "PB_Stav" _
+                                        OrElse ctrl.Name = "PB_StatusPob" _
+                                        OrElse ctrl.Name = "PB_StatusSA" _
+                                        OrElse ctrl.Name = "PB_Call_Typ" _
+                                        OrElse ctrl.Name = "PB_History" _
+                                        OrElse Len(ctrl.Tag) = 0 Then
 
                                         Me.Cursor = Cursors.Default
                                     Else
@@ -1425,17 +1414,17 @@ Public Class TemplateListBox
                                 End If
 
                                 ' Without a TooltipCtrl, only the cursor is updated.
-                                If mTooltipCtrl Is Nothing OrElse Not GetControlVisible(cursorIndex, flagCtrl.Name) Then
+                                If mTooltipCtrl Is Nothing OrElse Not GetControlVisible(cursorIndex, ctrl.Name) Then
                                     Exit For
                                 End If
 
-                                Dim index As String = flagCtrl.Name & cursorIndex.ToString()
+                                Dim index As String = ctrl.Name & cursorIndex.ToString()
 
                                 ' The tooltip is reset when the pointer moves to a control with a
                                 ' different name. Moving between rows on the same control leaves
                                 ' it as set.
-                                If (mTooltipDisplayedPolozka <> flagCtrl.Name) Then
-                                    mTooltipDisplayedPolozka = flagCtrl.Name
+                                If (mTooltipDisplayedPolozka <> ctrl.Name) Then
+                                    mTooltipDisplayedPolozka = ctrl.Name
                                     mTooltipCtrl.SetToolTip(Me, "")
                                     mTooltipDisplayed = False
                                 End If
@@ -1448,7 +1437,7 @@ Public Class TemplateListBox
                                         mTooltipDisplayed = True
                                     End If
                                 Else
-                                    index = flagCtrl.Name & "-1"
+                                    index = ctrl.Name & "-1"
 
                                     If mTooltipTextList.ContainsKey(index) Then
                                         If Not mTooltipDisplayed Then
@@ -1503,10 +1492,7 @@ Public Class TemplateListBox
                     If FindPreviousFocusIndex() Then
                         mTabMode = True
 
-                        Dim Rect As Rectangle
-
-                        Rect = GetItemRectangle(SelectedIndex)
-                        Me.Invalidate(Rect)
+                        Me.Invalidate(GetItemRectangle(SelectedIndex))
 
                         Return True
                     Else
@@ -1522,10 +1508,7 @@ Public Class TemplateListBox
                     If FindNextFocusIndex() Then
                         mTabMode = True
 
-                        Dim Rect As Rectangle
-
-                        Rect = GetItemRectangle(SelectedIndex)
-                        Me.Invalidate(Rect)
+                        Me.Invalidate(GetItemRectangle(SelectedIndex))
 
                         Return True
                     Else
@@ -1614,9 +1597,7 @@ Public Class TemplateListBox
     End Sub
 
 
-    ' Nested Types
     Public Enum BindingModeType
-        ' Fields
         Automatic = 0
         Custom = 1
         AutoAndCustom = 2
@@ -1624,10 +1605,8 @@ Public Class TemplateListBox
 
     Public Class ObjectCollection
         Inherits System.Windows.Forms.ListBox.ObjectCollection
-        ' Fields
         Private owner As TemplateListBox
 
-        ' Methods
         Public Sub New(ByVal owner As TemplateListBox)
             MyBase.New(owner)
             Me.owner = owner
@@ -1657,15 +1636,13 @@ Public Class TemplateListBox
     ''' <summary>
     ''' Returns the shared template instance whatever row is passed.
     ''' </summary>
-    Friend Function Find(ByVal Index As DataRowView) As TemplateItem
+    Friend Function Find(ByVal Row As DataRowView) As TemplateItem
         Dim i As Integer
-        Dim Ixx As Integer
 
         Me.SuspendLayout()
-        Ixx = SelectedIndex
 
         For i = 0 To Me.Items.Count - 1 Step 1
-            If Me.Items.IndexOf(Index) = 1 Then
+            If Me.Items.IndexOf(Row) = 1 Then
             End If
         Next
 

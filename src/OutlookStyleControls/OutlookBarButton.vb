@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Drawing
-Imports System.Windows.Forms
 
 Namespace OutlookStyleControls
 Public Class OutlookBarButton
