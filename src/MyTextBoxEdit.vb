@@ -284,12 +284,11 @@ Public Class MyTextBoxEdit
     Friend WriteOnly Property MySetListofComboBox() As String
         Set(ByVal value As String)
             ' v textu je text oddělen ";"
-            Dim Text As String = value
             Dim ArrayText() As String
             ComboBox1.Items.Clear()
             ' Entries are split on ";", trimmed, and blanks are dropped. ComboBox1 is sorted, so
             ' "Phone; Email;;Fax " lists "Email", "Fax", "Phone". Duplicates are kept.
-            ArrayText = Text.Split(";"c)
+            ArrayText = value.Split(";"c)
             For Each itm As String In ArrayText
                 If itm.Trim <> "" Then
                     ComboBox1.Items.Add(itm.Trim)
@@ -300,13 +299,11 @@ Public Class MyTextBoxEdit
     Friend WriteOnly Property MySetListofComboBoxArray() As String()
         '=======================================================
         Set(ByVal value As String())
-            Dim ArrayText() As String
-            ArrayText = value
             ComboBox2.DropDownStyle = ComboBoxStyle.DropDown
             ComboBox2.Items.Clear()
             ' A Nothing array or a Nothing entry throws here. Entries equal to the VsechnyKontakty
             ' resource are skipped, and that comparison uses the untrimmed entry.
-            For Each itm As String In ArrayText
+            For Each itm As String In value
                 If itm.Trim <> "" Then
                     If itm <> My.Resources.Resource1.VsechnyKontakty Then
                         ComboBox2.Items.Add(itm.Trim)

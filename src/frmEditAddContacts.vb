@@ -5,7 +5,6 @@ Public Class frmEditAddContacts
     ''' loop over Pole has to skip Nothing.
     ''' </summary>
     Dim Pole(0) As MyContactItem
-    Dim Other_polozky As String
     Dim mListIndex_Default As String = My.Resources.Resource1.Contact_List
     Dim mListIndex As String = mListIndex_Default
     Dim Typ_Seznam As Integer = 888
@@ -138,12 +137,11 @@ Public Class frmEditAddContacts
         End If
 
         If Len(Other) <> 0 Then
-            Dim Pom(1, 0) As String
-            Dim pole() As String = Other.Split(Chr(11))
+            Dim Radky() As String = Other.Split(ControlChars.VerticalTab)
             Dim radek As String
 
-            ' Entries are separated by Chr(11). Blank entries and entries without "=" are dropped.
-            For Each radek In pole
+            ' Entries are separated by a vertical tab. Blank entries and entries without "=" are dropped.
+            For Each radek In Radky
                 If Len(radek.Trim) <> 0 Then
                     If InStr(radek, "=") <> 0 Then
                         ' InStr is 1-based and Substring is 0-based. Example: "Fax=123" gives
@@ -189,11 +187,11 @@ Public Class frmEditAddContacts
             For Each Item In Pole
                 If Not Item Is Nothing Then
                     If Not Len(Item.MeTextBoxEdit.MyPolozkaText) = 0 And Not Len(Item.MeTextBoxEdit.MyHodnotaText) = 0 Then
-                        ' Builds the same label=value plus Chr(11) format that Napln_Polozky
+                        ' Builds the same label=value plus vertical tab format that Napln_Polozky
                         ' parses. Items with an empty label or value are not stored. OtherSearch
                         ' holds only the values.
-                        Other = Other & Item.MeTextBoxEdit.MyPolozkaText & "=" & Item.MeTextBoxEdit.MyHodnotaText & Chr(11)
-                        OtherSearch = OtherSearch & Item.MeTextBoxEdit.MyHodnotaText & Chr(11)
+                        Other = Other & Item.MeTextBoxEdit.MyPolozkaText & "=" & Item.MeTextBoxEdit.MyHodnotaText & ControlChars.VerticalTab
+                        OtherSearch = OtherSearch & Item.MeTextBoxEdit.MyHodnotaText & ControlChars.VerticalTab
                     End If
                 End If
             Next
@@ -234,8 +232,8 @@ Public Class frmEditAddContacts
             For Each Item In Pole
                 If Not Item Is Nothing Then
                     If Not Len(Item.MeTextBoxEdit.MyPolozkaText) = 0 And Not Len(Item.MeTextBoxEdit.MyHodnotaText) = 0 Then
-                        Other = Other & Item.MeTextBoxEdit.MyPolozkaText & "=" & Item.MeTextBoxEdit.MyHodnotaText & Chr(11)
-                        OtherSearch = OtherSearch & Item.MeTextBoxEdit.MyHodnotaText & Chr(11)
+                        Other = Other & Item.MeTextBoxEdit.MyPolozkaText & "=" & Item.MeTextBoxEdit.MyHodnotaText & ControlChars.VerticalTab
+                        OtherSearch = OtherSearch & Item.MeTextBoxEdit.MyHodnotaText & ControlChars.VerticalTab
                     End If
                 End If
             Next
@@ -263,8 +261,8 @@ Public Class frmEditAddContacts
                 For Each Item In Pole
                     If Not Item Is Nothing Then
                         If Not Len(Item.MeTextBoxEdit.MyPolozkaText) = 0 And Not Len(Item.MeTextBoxEdit.MyHodnotaText) = 0 Then
-                            Other = Other & Item.MeTextBoxEdit.MyPolozkaText & "=" & Item.MeTextBoxEdit.MyHodnotaText & Chr(11)
-                            OtherSearch = OtherSearch & Item.MeTextBoxEdit.MyHodnotaText & Chr(11)
+                            Other = Other & Item.MeTextBoxEdit.MyPolozkaText & "=" & Item.MeTextBoxEdit.MyHodnotaText & ControlChars.VerticalTab
+                            OtherSearch = OtherSearch & Item.MeTextBoxEdit.MyHodnotaText & ControlChars.VerticalTab
                         End If
                     End If
                 Next
@@ -280,12 +278,10 @@ Public Class frmEditAddContacts
 
     Friend Sub Add_NewContact(Optional Polozka As String = "", Optional Hodnota As String = "", Optional ListMember As String = "")
         Dim MeContactItem As New MyContactItem()
-        Dim NewTexContactItem As String
 
         ' The new upper bound is the old length, so the array grows by one. Example: length 1
         ' becomes upper bound 1, length 2, and the item goes to index 1.
         ReDim Preserve Pole(Pole.Count)
-        NewTexContactItem = My.Resources.Resource1.Contact_Next
         Pole(Pole.Count - 1) = MeContactItem
 
         With MeContactItem
@@ -293,7 +289,7 @@ Public Class frmEditAddContacts
             .Name = My.Resources.Resource1.Contact_Name & Pole.Count.ToString
             .Size = New Size(100, 32)
             .MeTextBoxEdit.MySetListofComboBox = IIf(Len(ListMember) = 0, mListIndex, ListMember)
-            .MeTextBoxEdit.MyBasicText = NewTexContactItem
+            .MeTextBoxEdit.MyBasicText = My.Resources.Resource1.Contact_Next
             .MyEditAllow = True
             .MeTextBoxEdit.MyPolozkaText = Polozka
             .MeTextBoxEdit.MyHodnotaText = Hodnota
@@ -337,7 +333,7 @@ Public Class frmEditAddContacts
     Private mNewContact As Boolean = False
     Private mIndex As Integer
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button_AddField.Click
+    Private Sub Button_AddField_Click(sender As Object, e As EventArgs) Handles Button_AddField.Click
         Add_NewContact()
     End Sub
 

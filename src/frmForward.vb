@@ -1,12 +1,12 @@
 ''' <summary>
 ''' Call forwarding of the extension. Presmerovani holds what the server sent in POV2: the
-''' fourteen numbers in the order of PresmerovaniSet's kinds, each ended by Chr(11). OK sends
+''' fourteen numbers in the order of PresmerovaniSet's kinds, each ended by a vertical tab. OK sends
 ''' each kind whose number was changed or cleared.
 ''' </summary>
 Public Class frmForward
 
     Private Function Hodnota(ByVal Druh As Integer) As String
-        Dim Hodnoty() As String = Presmerovani.Split(Chr(11))
+        Dim Hodnoty() As String = Presmerovani.Split(ControlChars.VerticalTab)
         Return If(Druh <= Hodnoty.Length, Hodnoty(Druh - 1), "")
     End Function
 

@@ -40,7 +40,7 @@ Public Class frmImport
         StringRow = ""
         ' Quoting applies only when ChkUvoz is checked. With an empty Uvozovky, SplitString treats
         ' quote characters as ordinary text.
-        Uvozovky = IIf(ChkUvoz.Checked, Chr(34), "").ToString
+        Uvozovky = IIf(ChkUvoz.Checked, ControlChars.Quote, "").ToString
         Oddelovac = IIf(OptOdd1.Checked, ",", ";").ToString
         ' Typ "1" marks the personal list (OptSez1) and "0" the central one. Export_CSV filters
         ' rows on the same two values.
@@ -134,9 +134,9 @@ Public Class frmImport
                     End If
                 End If
             Catch ex As Exception
-                MsgBox(My.Resources.Resource1.Import_RowEx & " " & VB.Chr(13) & StringRow & " " & _
-                       My.Resources.Resource1.Import_RowErr & " " & VB.Chr(13) & _
-                       Chr(34) & ex.Message & Chr(34) & " " & _
+                MsgBox(My.Resources.Resource1.Import_RowEx & " " & vbCr & StringRow & " " & _
+                       My.Resources.Resource1.Import_RowErr & " " & vbCr & _
+                       ControlChars.Quote & ex.Message & ControlChars.Quote & " " & _
                        My.Resources.Resource1.Import_RowMsg, MsgBoxStyle.Critical, My.Resources.Resource1.Import_RowMsgTitle)
                 CelkemErr += 1
             End Try
@@ -220,12 +220,10 @@ Public Class frmImport
         Dim HomePhone, MobilePhone, Telephone As String
         Dim TelephoneName As String
         Dim FirmaName As String
-        Dim Titul As String
         ' &H378 is 888 decimal, the value the checks in the loop compare against. Every ID is
         ' reassigned below before the loop starts.
         Dim FirmaID As Integer = &H378
         Dim TelephoneNameID As Integer = &H378
-        Dim TelephoneID As Integer = &H378
         Dim MobilePhoneID As Integer = &H378
         Dim FirmaTelephoneNumberID As Integer = &H378
         Dim HomePhoneID As Integer = &H378
@@ -287,7 +285,6 @@ Public Class frmImport
                 Telephone = ""
                 MobilePhone = ""
                 HomePhone = ""
-                Titul = ""
 
                 StringRow = reader.ReadLine
 
@@ -386,7 +383,6 @@ Public Class frmImport
         Dim Pocitadlo As Integer = 0
         Dim Vystup As String = ""
         Dim intFile As Integer
-        Dim ahandle As Integer
         Dim Uvozovky As String
         Dim DR As DataRow
         Dim DRh As DataRow
@@ -397,12 +393,12 @@ Public Class frmImport
         FileOpen(intFile, Soubor, OpenMode.Output, OpenAccess.Write)
 
         OddelovacCarka = IIf(OptOdd1.Checked, ",", ";").ToString
-        Uvozovky = IIf(ChkUvoz.Checked, Chr(34), "").ToString
+        Uvozovky = IIf(ChkUvoz.Checked, ControlChars.Quote, "").ToString
 
         If OptSez1.Checked Or OptSez2.Checked Then
             ' Both passes advance the progress bar once per table row, hence twice the row count.
             ProgressBar1.Maximum = frmClientDORMETOR.dt_Contacts.Rows.Count * 2
-            ahandle = 0
+            Pocitadlo = 0
             For Each DRh In frmClientDORMETOR.dt_Contacts.Rows
                 If (OptSez1.Checked And DRh("Typ").ToString = "1") Or _
                     (OptSez2.Checked And DRh("Typ").ToString = "0") Then
@@ -410,8 +406,8 @@ Public Class frmImport
                     ' the keys that appear in exported rows.
                     Vystup = DoplnZahlavi(Vystup, DRh("Other").ToString, OddelovacCarka, Uvozovky)
                 End If
-                ahandle += 1
-                ProgressBar1.Value = ahandle
+                Pocitadlo += 1
+                ProgressBar1.Value = Pocitadlo
             Next
             ' Vystup already ends with a separator, so every line, the header included, ends with
             ' one. With no Other keys, the line ends right after HomePhone.
@@ -456,17 +452,17 @@ Public Class frmImport
                     ' Counts only rows written, which is the number shown in the final message.
                     i += 1
                 End If
-                ahandle += 1
-                ProgressBar1.Value = ahandle
+                Pocitadlo += 1
+                ProgressBar1.Value = Pocitadlo
             Next
         Else
             ' History has no list filter, so every row of dt_History is written.
             ProgressBar1.Maximum = frmClientDORMETOR.dt_History.Rows.Count * 2
-            ahandle = 0
+            Pocitadlo = 0
             For Each DRh In frmClientDORMETOR.dt_History.Rows
                 Vystup = DoplnZahlavi(Vystup, DRh("Other").ToString, OddelovacCarka, Uvozovky)
-                ahandle += 1
-                ProgressBar1.Value = ahandle
+                Pocitadlo += 1
+                ProgressBar1.Value = Pocitadlo
             Next
             'zapíšu záhlaví
             PrintLine(intFile, _
@@ -505,9 +501,9 @@ Public Class frmImport
                           DR("TelephoneNumber").ToString & _
                           Uvozovky & OddelovacCarka & _
                           DoplnVetu(Vystup, DR("Other").ToString, OddelovacCarka, Uvozovky))
-                ahandle += 1
+                Pocitadlo += 1
                 i += 1
-                ProgressBar1.Value = ahandle
+                ProgressBar1.Value = Pocitadlo
             Next
         End If
         MsgBox(My.Resources.Resource1.Export_Msg1 & " " & i & " " & _
@@ -575,7 +571,6 @@ Public Class frmImport
         Dim ss As String
         Dim vh As String
         Dim vo() As String
-        Dim co As String
         Dim vt() As String
         Dim voupp As Integer
         Dim vp As Integer
@@ -601,10 +596,9 @@ Public Class frmImport
                         hh = vh.Substring(poz)
                         'Doplnění hodnot do správných prvků pole vt
                         For vp = 0 To vo.GetUpperBound(0)
-                            co = vo(vp)
                             ' The header names are stored with their quotes, so the key is wrapped
                             ' the same way before comparing.
-                            If Uvozovky & ss & Uvozovky = co Then vt(vp) = hh
+                            If Uvozovky & ss & Uvozovky = vo(vp) Then vt(vp) = hh
                         Next
                     End If
                 Next
@@ -626,7 +620,6 @@ Public Class frmImport
 
     Private Sub Export_Click(ByVal sender As System.Object, _
                              ByVal e As System.EventArgs) Handles Export.Click
-        Dim Soubor As String
         ProgressBar1.Visible = True
         SaveFileDialog1.RestoreDirectory = True
         SaveFileDialog1.Title = My.Resources.Resource1.Export_Msg3 & " (" & _
@@ -643,8 +636,7 @@ Public Class frmImport
         End If
 
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Soubor = SaveFileDialog1.FileName
-            Export_CSV(Soubor)
+            Export_CSV(SaveFileDialog1.FileName)
             ChDir(Application.StartupPath)
             ProgressBar1.Value = 0
         End If
@@ -658,7 +650,6 @@ Public Class frmImport
     Private Sub CmdOutlook_Click(ByVal sender As System.Object, _
                                  ByVal e As System.EventArgs) Handles CmdOutlook.Click
         ' spustí vkládání kontaktů klikem na příslušné tlačítko
-        Dim Soubor As String
         ProgressBar1.Visible = True
 
         ' Import is refused without the right to the chosen list. History needs no check here
@@ -679,21 +670,18 @@ Public Class frmImport
             OpenFileDialog1.FilterIndex = 1
         End If
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Soubor = OpenFileDialog1.FileName
-            Import_Outlook(Soubor)
+            Import_Outlook(OpenFileDialog1.FileName)
         End If
         Err.Clear()
         ProgressBar1.Visible = False
     End Sub
 
 
-    Private Function ZbavseHorizontalTabaNahrad(ByVal Vstup As String _
+    Private Function ZbavseVertikalTabaNahrad(ByVal Vstup As String _
                                                 , ByVal Znak As Char) As String
         'Procedura nahradí vertikální tabulátor v řetězci zadaným znakem
-        Dim Vystup As String
         ' Vertical tab is the entry separator used in Other and OtherSearch.
-        Vystup = Vstup.Replace(vbVerticalTab, Znak)
-        Return Vystup
+        Return Vstup.Replace(vbVerticalTab, Znak)
     End Function
 
     Private Function ZbavseUvozovek(ByVal Vstup As String) As String
@@ -704,9 +692,9 @@ Public Class frmImport
         ' becomes an empty string.
         If Len(Vstup) Then
             'Kontrola na začátek řetězce
-            If (Vystup.StartsWith(Chr(34))) Then Vystup = Vystup.Remove(0, 1)
+            If (Vystup.StartsWith(ControlChars.Quote)) Then Vystup = Vystup.Remove(0, 1)
             'Kontrola na konec řetězce
-            If (Vystup.EndsWith(Chr(34))) Then
+            If (Vystup.EndsWith(ControlChars.Quote)) Then
                 Vystup = Vystup.Remove(Len(Vystup) - 1, 1)
             End If
         End If
@@ -734,7 +722,6 @@ Public Class frmImport
     End Sub
 
     Private Sub Import_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Import.Click
-        Dim Soubor As String
         ProgressBar1.Visible = True
 
         If (OptSez1.Checked And Not Pravo_VlastniSeznam) Or (OptSez2.Checked And Not Pravo_CentralniSeznam) Then
@@ -753,8 +740,7 @@ Public Class frmImport
             OpenFileDialog1.FilterIndex = 1
         End If
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Soubor = OpenFileDialog1.FileName
-            Import_DSW(Soubor)
+            Import_DSW(OpenFileDialog1.FileName)
             Err.Clear()
         End If
         ProgressBar1.Visible = False

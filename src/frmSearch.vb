@@ -68,7 +68,7 @@ Public Class frmSearch
     ''' A typed quote is doubled (ab"c becomes ab""c) so it stays inside the quoted LIKE pattern.
     ''' </summary>
     Private Function EscapeFind(ByVal Value As String) As String
-        Return Replace(Value, Chr(34), Chr(34) & Chr(34))
+        Return Replace(Value, ControlChars.Quote, ControlChars.Quote & ControlChars.Quote)
     End Function
 
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
@@ -77,24 +77,24 @@ Public Class frmSearch
         If Len(TxtFind0.Text) <> 0 Then
             ' The first filled field gets no connector; later ones are joined with OR when Opt0 is
             ' checked, otherwise with AND.
-            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Jmeno LIKE " & Chr(34) & "*" + EscapeFind(TxtFind0.Text) + "*" & Chr(34)
+            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Jmeno LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind0.Text) + "*" & ControlChars.Quote
         End If
         If Len(TxtFind1.Text) <> 0 Then
             ' The phone text is matched against three columns, grouped in parentheses so the
             ' AND/OR applies to the group as a whole.
-            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "(Tcislo1 LIKE " & Chr(34) & "*" + EscapeFind(TxtFind1.Text) + "*" & Chr(34) & " OR Tcislo2 LIKE " & Chr(34) & "*" + EscapeFind(TxtFind1.Text) + "*" & Chr(34) & " OR Tcislo3 LIKE " & Chr(34) & "*" + EscapeFind(TxtFind1.Text) + "*" & Chr(34) & ")"
+            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "(Tcislo1 LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind1.Text) + "*" & ControlChars.Quote & " OR Tcislo2 LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind1.Text) + "*" & ControlChars.Quote & " OR Tcislo3 LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind1.Text) + "*" & ControlChars.Quote & ")"
         End If
         If Len(TxtFind2.Text) <> 0 Then
-            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Firma LIKE " & Chr(34) & "*" + EscapeFind(TxtFind2.Text) + "*" & Chr(34)
+            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Firma LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind2.Text) + "*" & ControlChars.Quote
         End If
         If Len(TxtFind3.Text) <> 0 Then
-            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Ulice LIKE " & Chr(34) & "*" + EscapeFind(TxtFind3.Text) + "*" & Chr(34)
+            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Ulice LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind3.Text) + "*" & ControlChars.Quote
         End If
         If Len(TxtFind4.Text) <> 0 Then
-            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Mesto LIKE " & Chr(34) & "*" + EscapeFind(TxtFind4.Text) + "*" & Chr(34)
+            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "Mesto LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind4.Text) + "*" & ControlChars.Quote
         End If
         If Len(TxtFind5.Text) <> 0 Then
-            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "PSC LIKE " & Chr(34) & "*" + EscapeFind(TxtFind5.Text) + "*" & Chr(34)
+            ConvertSQL = ConvertSQL & IIf(Len(ConvertSQL) <> 0, IIf(Opt0.Checked, " OR ", " AND "), "").ToString & "PSC LIKE " & ControlChars.Quote & "*" + EscapeFind(TxtFind5.Text) + "*" & ControlChars.Quote
         End If
         ' If every field is empty, nothing is sent, even when an option change has enabled the
         ' button.

@@ -1,5 +1,3 @@
-Imports System.Windows.Forms.Keys
-Imports DalsaRio.OutlookStyleControls
 
 Public Class frmSetting
 
@@ -88,10 +86,10 @@ Public Class frmSetting
         TextBoxKeyClipBoard.Text = CType(KlavesaClipBoard, Windows.Forms.Keys).ToString
 
         Dim flag As Integer = CInt(Val(RegGet("KeyFlag", "0", "ShortKey")))
-        CheckBoxALT.CheckState = CType(IIf((flag And 1) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
-        CheckBoxCTRL.CheckState = CType(IIf((flag And 2) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
-        CheckBoxShift.CheckState = CType(IIf((flag And 4) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
-        CheckBoxWIN.CheckState = CType(IIf((flag And 8) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
+        CheckBoxALT.CheckState = CType(IIf((flag And MOD_ALT) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
+        CheckBoxCTRL.CheckState = CType(IIf((flag And MOD_CONTROL) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
+        CheckBoxShift.CheckState = CType(IIf((flag And MOD_SHIFT) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
+        CheckBoxWIN.CheckState = CType(IIf((flag And MOD_WIN) <> 0, Windows.Forms.CheckState.Checked, Windows.Forms.CheckState.Unchecked), Windows.Forms.CheckState)
 
         ChkSaveClipboard.Checked = IIf(RegGet("Clipboard", "0", "Konstanty") = "0", False, True)
 
@@ -167,7 +165,7 @@ Public Class frmSetting
         '"key","k","key",klávesa,kód klávesy
         '"flag","k","flag",Modifikace,kód modifikátoru (1-ALT,2-CTRL,4-Shift,8-Win)
         RegSet("Key", KlavesaClipBoard.ToString, "ShortKey")
-        RegSet("KeyFlag", CInt(IIf(CheckBoxALT.CheckState = Windows.Forms.CheckState.Checked, 1, 0) + IIf(Me.CheckBoxCTRL.CheckState = Windows.Forms.CheckState.Checked, 2, 0) + IIf(Me.CheckBoxShift.CheckState = Windows.Forms.CheckState.Checked, 4, 0) + IIf(Me.CheckBoxWIN.CheckState = Windows.Forms.CheckState.Checked, 8, 0)).ToString, "ShortKey")
+        RegSet("KeyFlag", CInt(IIf(CheckBoxALT.CheckState = Windows.Forms.CheckState.Checked, MOD_ALT, 0) + IIf(Me.CheckBoxCTRL.CheckState = Windows.Forms.CheckState.Checked, MOD_CONTROL, 0) + IIf(Me.CheckBoxShift.CheckState = Windows.Forms.CheckState.Checked, MOD_SHIFT, 0) + IIf(Me.CheckBoxWIN.CheckState = Windows.Forms.CheckState.Checked, MOD_WIN, 0)).ToString, "ShortKey")
 
         '-- Ukládat číslo do schránky
         RegSet("Clipboard", IIf(ChkSaveClipboard.Checked, "1", "0").ToString, "Konstanty")

@@ -1,5 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Security.Permissions
 Imports System.Drawing
 Imports System.Windows.Forms
 
