@@ -91,8 +91,8 @@ Module CommandLine
         hang_down = Array.FindIndex(CMD, AddressOf HangDown)
         runagain = Array.FindIndex(CMD, AddressOf SecondRun)
         exitprog = Array.FindIndex(CMD, AddressOf EndProgram)
-        forw_num = Argument(CMD, Array.FindIndex(CMD, AddressOf Presmerovani))
-        forw_type = Argument2(CMD, Array.FindIndex(CMD, AddressOf Presmerovani))
+        forw_type = Argument(CMD, Array.FindIndex(CMD, AddressOf Presmerovani))
+        forw_num = Argument2(CMD, Array.FindIndex(CMD, AddressOf Presmerovani))
 
         ' Pokud již program neběží, nebo byl zadán přepínač pro spuštění další instance programu
         If Not PrevInstance() Or runagain <> -1 Then
@@ -142,14 +142,14 @@ Module CommandLine
         ' The value after -F is the forward type and the one after that is the number. For
         ' example, "-F 3 123" stores ForwardType "11" and ForwardNumber "123". Val gives 0 for a
         ' missing or non-numeric type, so nothing is stored then.
-        If Val(forw_num) >= 1 And Val(forw_num) <= 6 Then
+        If Val(forw_type) >= 1 And Val(forw_type) <= 6 Then
             zmena = "ForwardType"
-            RegSet(zmena, (Val(forw_num) + 8).ToString, "CMD")
-            If forw_type.Length <> 0 Then
+            RegSet(zmena, (Val(forw_type) + 8).ToString, "CMD")
+            If forw_num.Length <> 0 Then
                 zmena = "ForwardNumber"
                 ' Argument2 returns "" when the number is missing or starts with "-", so a type
                 ' can be stored without a number.
-                RegSet(zmena, forw_type, "CMD")
+                RegSet(zmena, forw_num, "CMD")
             End If
             Cmd_Line = True
         End If

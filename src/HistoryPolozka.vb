@@ -21,7 +21,7 @@ Public Class HistoryPolozka
         ' Clicking the item or its link dials the number shown as the link text.
         RozhraniServer.Pob_Dial(LinkLabel_Telefon.Text)
     End Sub
-    Private Sub UserControl1_CustomDataInitialization(ByVal e As CustomDataInitializationEventArgs) Handles Me.CustomDataInitialization
+    Private Sub HistoryPolozka_CustomDataInitialization(ByVal e As CustomDataInitializationEventArgs) Handles Me.CustomDataInitialization
         'ToolTip
 
         SetControlTooltipText(e.ListItemIndex, TB_HistoryName, "Telefon: " & e.DataItem.Row("TelephoneNumber").ToString)

@@ -1,20 +1,17 @@
 Option Strict Off
 Option Explicit On
 Module RozhraniServer
-    'UPGRADE_WARN: Dim has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="9B7D5ADD-D8FE-4819-A36C-6DEDAF088CC7"'
     Dim InConference As String
     Dim InPridrzeni As String
     Dim InStridani As String
     Dim InAktKonference As Boolean
 
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Send(ByVal Co As String)
 
         'Send To Server Pobocka Volani
-        frmClientDORMETOR.ClientSock.SendData(Co & vbTab & Chr(13))
+        frmClientDORMETOR.ClientSock.SendData(Co & vbTab & vbCr)
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Function Pob_Dial(ByVal Na_Pobocku As String) As Long
 
         Dim Number As String
@@ -25,7 +22,6 @@ Module RozhraniServer
         If Len(Number) Then Send("DIAS" & Number)
         frmClientDORMETOR.UserDisplay.VytocitCislo = Number
     End Function
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_ClearConnection()
 
         'Send To Server Pobocka Volani ClearConnection
@@ -33,60 +29,48 @@ Module RozhraniServer
         frmClientDORMETOR.UserDisplay.VytocitCislo = ""
         frmClientDORMETOR.UserDisplay.DisplayText = ""
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_Answer()
 
-        If AktStavPobocky = 1 Then Send("ANSS")
+        If AktStavPobocky = S01_ringState Then Send("ANSS")
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_Pridrzeni(ByVal Pobocka As String)
-
-        Dim Number As String
 
         'Send To Server Pobocka Volani SetPridrzeni
 
-        If AktStavPobocky <> 3 Then
-            Number = Test_TeleNumber(Pobocka)
-            Send("CON1" & Number)
+        If AktStavPobocky <> S03_idleState Then
+            Send("CON1" & Test_TeleNumber(Pobocka))
         End If
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_Zpet()
 
         'Send To Server Pobocka Volani ZpetPridrzeni
         Send("RECS")
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_Stridani()
 
         'Send To Server Pobocka Volani Stridani
         Send("ALTS")
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_Predani()
 
         Send("TRA1")
         Pob_ClearConnection()
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_BPredani(ByVal Komu As String)
 
         'Predani Hovoru Pobocka Polozi Soucastne hovor do Pridrzeni
         'Cekame na Pobc. v Pridrzeni = Zazvoneni Pobc.v Pridrze.( Prij. BpobStav(PobcV_Pridrzeni)=BsTelRingBack)
         'Pak Provedeme Predani hovorupobr.v Pridrz. Pobc. ktere hovor prenecha
 
-        Dim Number As String
-
         'Pridrzeni
-        Number = Test_TeleNumber(Komu)
-        Pob_Pridrzeni(Number)
+        Pob_Pridrzeni(Test_TeleNumber(Komu))
 
-        While AktStavPobocky = 3
+        While AktStavPobocky = S03_idleState
 
             System.Windows.Forms.Application.DoEvents()
 
@@ -96,42 +80,36 @@ Module RozhraniServer
         Pob_Predani()
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_Konference()
 
         'Send To Server Pobocka Volani Konference
         Send("KON1")
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_CallBack()
 
         'Send To Server Pobocka Volani CallBack
         Send("CAB1")
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_PredatPrichoziHovor(ByVal Na_Tel_Cislo As String)
 
         'Send To Server Pobocka Volani Predani Prichoziho hovoru Neobsazene Pobocce
         Send("PRES" & Na_Tel_Cislo)
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_ClientOdhlasit()
 
         'Send To Server Pobocka Volani Odhlaseni Z Provozni Skupiny
         Send("STOS")
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_ClientPobockaStav(ByVal Stav As Integer)
 
         'Send To Server ZmenaStavu Pobocky S:Online D:OnBreak NO:Pridani Pobocky Do ProvozniSkupiny AFTWRK, NI: NO Ready, DND, 
         Send("STBS" & Stav)
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub Pob_ClientPrihlásit()
 
         If RegGet("AsWindows", "0", "PBXServer") <> "0" Or CMD_Domain Then
@@ -162,7 +140,6 @@ Module RozhraniServer
         End If
 
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Function Test_TeleNumber(ByVal Number As String) As String
         Dim i As Integer
         Dim DialNumber As String = ""
@@ -196,7 +173,6 @@ Module RozhraniServer
         End If
 
     End Function
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Function Nahrad_TeleNumber(ByVal Number As String, ByVal NumberOrig As String) As String
         Dim NewNumber As String
         Dim j, k As Integer
@@ -207,44 +183,38 @@ Module RozhraniServer
         If j <> 0 Or k <> 0 Then
 
             NewNumber = InputBox(My.Resources.Resource1.Dial_1 & " " & Mid$(Number, IIf(j <> 0, j, k), 1) & " " & _
-             My.Resources.Resource1.Dial_2 & " " & CStr(NumberOrig) & " .", My.Resources.Resource1.Dial_MsgTitle, "111")
+             My.Resources.Resource1.Dial_2 & " " & NumberOrig & " .", My.Resources.Resource1.Dial_MsgTitle, "111")
             NewNumber = Number.Substring(0, CInt(IIf(j <> 0, j, k)) - 1) & NewNumber & Number.Substring(CInt(IIf(j <> 0, j, k)))
             Nahrad_TeleNumber = Nahrad_TeleNumber(NewNumber, NewNumber)
         End If
 
     End Function
 #Region "IS DEF"
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub VymazIS()
         InConference = ""
         InPridrzeni = ""
         InStridani = ""
         InAktKonference = False
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub SetInConferenceInStridaniSetInPridrzeniInAktKonference(ByVal Conference As String, ByVal Stridani As String, ByVal Pridrzeni As String, ByVal BKonference As Boolean)
         InConference = Conference
         InPridrzeni = Pridrzeni
         InStridani = Stridani
         InAktKonference = BKonference
     End Sub
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Function IsInConference() As String
         frmClientDORMETOR.Timer_ISIS.Enabled = True
         IsInConference = InConference
     End Function
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Function IsInPridrzeni() As String
         frmClientDORMETOR.Timer_ISIS.Enabled = True
         IsInPridrzeni = InPridrzeni
     End Function
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Function IsInStridani() As String
         frmClientDORMETOR.Timer_ISIS.Enabled = True
         IsInStridani = InStridani
     End Function
 #End Region
-    'UPGRADE_NOTE: Public ignored because it is used within a module. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="49AE96E8-9C9B-47DA-AD1D-109004F48B40"'
     Friend Sub UlozZkraceneVolby()
         Dim s As String = ""
         Dim i As Integer

@@ -210,10 +210,10 @@ Friend Class UserDisplay
 
     Private Sub img_FrameChangeHandler(ByVal sender As Object, ByVal e As EventArgs)
 
-        Dim okpo As Graphics = txtRadek1.CreateGraphics
+        Dim g As Graphics = txtRadek1.CreateGraphics
         System.Drawing.ImageAnimator.UpdateFrames(Me.mImage)
         ' Frames are drawn 100 px left of the control's right edge, on the label's surface.
-        okpo.DrawImage(Me.mImage, Me.Width - 100, 0)
+        g.DrawImage(Me.mImage, Me.Width - 100, 0)
 
     End Sub
 

@@ -49,7 +49,6 @@ Public Class UserPolozka
     ''' a row outside its picture boxes and labels.
     ''' </summary>
     Private Sub UserPolozka_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.DoubleClick
-        Dim Sendone As UserPolozka = sender
         ' The group list is handed to the edit form only when the form is not already visible,
         ' before it is shown.
         If Visible_frmEditAddContacts = False Then
@@ -66,14 +65,13 @@ Public Class UserPolozka
 
     End Sub
     Private Sub UserPolozka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Click
-        Dim SendOne As UserPolozka = sender
     End Sub
 
 
     ''' <summary>
     ''' Deleted or detached rows are skipped because their field values cannot be read.
     ''' </summary>
-    Private Sub UserControl1_CustomDataInitialization(ByVal e As TemplateItem.CustomDataInitializationEventArgs) Handles Me.CustomDataInitialization
+    Private Sub UserPolozka_CustomDataInitialization(ByVal e As TemplateItem.CustomDataInitializationEventArgs) Handles Me.CustomDataInitialization
 
         ' A Tooltip does not have to be set for every item. For efficiency, 
         ' set Tooltip text only for items that have data.

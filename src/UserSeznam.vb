@@ -41,8 +41,6 @@ Public Class UserSeznam
     End Sub
 
     Private Sub UserSeznam_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.DoubleClick
-        Dim freses As UserSeznam = CType(sender, UserSeznam)
-
         If Module1.Visible_frmEditAddContacts = False Then
             frmEditAddContacts.MyTextBoxEdit_Organizace.MySetListofComboBoxArray = frmClientDORMETOR.Skupiny
             frmEditAddContacts.Show()
@@ -57,11 +55,9 @@ Public Class UserSeznam
 
     End Sub
     Private Sub UserSeznam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Click
-        Dim freses As UserSeznam = CType(sender, UserSeznam)
-
     End Sub
 
-    Private Sub UserControl1_CustomDataInitialization(ByVal e As CustomDataInitializationEventArgs) Handles Me.CustomDataInitialization
+    Private Sub UserSeznam_CustomDataInitialization(ByVal e As CustomDataInitializationEventArgs) Handles Me.CustomDataInitialization
 
         'ToolTip
         If e.DataItem.Row.RowState = DataRowState.Deleted Or e.DataItem.Row.RowState = DataRowState.Detached Then
@@ -109,10 +105,10 @@ Public Class UserSeznam
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' A group's position in frmSeznamV.Skupiny is used as the combo index. A missing name or
         ' an index past the combo's items is ignored.
-        Dim texx As Integer = Array.IndexOf(frmSeznamV.Skupiny, LinkLabel1.Text.Trim)
-        If texx < 0 Then Exit Sub
-        If texx >= frmSeznamV.ComboBox_VyberSkupiny.Items.Count Then Exit Sub
-        frmSeznamV.ComboBox_VyberSkupiny.SelectedIndex = texx
+        Dim i As Integer = Array.IndexOf(frmSeznamV.Skupiny, LinkLabel1.Text.Trim)
+        If i < 0 Then Exit Sub
+        If i >= frmSeznamV.ComboBox_VyberSkupiny.Items.Count Then Exit Sub
+        frmSeznamV.ComboBox_VyberSkupiny.SelectedIndex = i
     End Sub
 
     Private Sub PB_Detail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PB_Detail.Click

@@ -76,7 +76,7 @@ Public Class WinSockClient
             Return "Connection failed"
         End If
         ' Send request to the server.
-        s.Send(requestBytes, requestBytes.Length, 0)
+        s.Send(requestBytes, requestBytes.Length, SocketFlags.None)
         ' Receive the server home page content.
         'Server returns the required HTML file in chuncks of 256 bytes.
         ' So it's required to check the response is complete.
@@ -86,7 +86,7 @@ Public Class WinSockClient
         Do
             ' Reads 256 bytes at a time as ASCII. The loop stops only when the server closes, with
             ' Receive returning 0.
-            bytesRead = s.Receive(receiveBytes, receiveBytes.Length, 0)
+            bytesRead = s.Receive(receiveBytes, receiveBytes.Length, SocketFlags.None)
             page = page + System.Text.Encoding.ASCII.GetString(receiveBytes, 0, bytesRead)
 
         Loop While (bytesRead > 0)
@@ -126,7 +126,6 @@ Public Class WinSockClient
     End Function
 
     Friend Function DisConnect() As Boolean
-        Dim AsyncOperation As IAsyncResult = Nothing
         ' Raised before Close, so handlers still see the link open. ConnectedI is left as is, so
         ' Connected then follows Client.Connected.
         RaiseEvent Connection_Closing()
