@@ -18,8 +18,6 @@ Partial Public Class frmClientDORMETOR
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 
-        Const WM_HOTKEY As Integer = &H312
-
         If m.Msg = WM_HOTKEY Then
 
             Dim myKey As IntPtr = m.WParam
@@ -92,7 +90,7 @@ Partial Public Class frmClientDORMETOR
         For i As Integer = 0 To 11
             Dim WriteKeyShortdt As Integer = CInt(dt_Key.Rows(i)(2))
             ' Example: Ctrl and Shift ticked give 2 + 4 = 6.
-            registeredKeyFlag = IIf(CBool(dt_Key.Rows(i)(3)), 1, 0) + IIf(CBool(dt_Key.Rows(i)(4)), 2, 0) + IIf(CBool(dt_Key.Rows(i)(5)), 4, 0) + IIf(CBool(dt_Key.Rows(i)(6)), 8, 0)  'alt 1 ctrl 2 shift 4 win 8
+            registeredKeyFlag = IIf(CBool(dt_Key.Rows(i)(3)), MOD_ALT, 0) + IIf(CBool(dt_Key.Rows(i)(4)), MOD_CONTROL, 0) + IIf(CBool(dt_Key.Rows(i)(5)), MOD_SHIFT, 0) + IIf(CBool(dt_Key.Rows(i)(6)), MOD_WIN, 0)  'alt 1 ctrl 2 shift 4 win 8
             If WriteKeyShortdt <> 0 Then
                 ' The id 101 + i must stay in step with the row mapping in WndProc.
                 RegisterHotKey(Me.Handle, 101 + i, registeredKeyFlag, WriteKeyShortdt)

@@ -6,7 +6,7 @@ Partial Public Class frmClientDORMETOR
     Public WithEvents dt_Key As DataTable
     Public WithEvents DataCallNA As DataView
 
-    Private Sub frmClientDalsaRioSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ClientSizeChanged
+    Private Sub frmClientDORMETOR_ClientSizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ClientSizeChanged
         ' Minimizing calls Skryj only when the CMD key End is "0".
         If Me.WindowState = FormWindowState.Minimized And RegGet("End", "0", "CMD") = "0" Then
             Skryj()
@@ -101,7 +101,7 @@ Partial Public Class frmClientDORMETOR
             Me.Height = CInt(IIf(CInt(Val(RegGet(Me.Name + "_HEIGHT", Me.Height.ToString, "Windows"))) < 0, Me.Height, CInt(Val(RegGet(Me.Name + "_HEIGHT", Me.Height.ToString, "Windows")))))
             Me.Width = CInt(IIf(CInt(Val(RegGet(Me.Name + "_WIDTH", Me.Width.ToString, "Windows"))) < 0, Me.Width, CInt(Val(RegGet(Me.Name + "_WIDTH", Me.Width.ToString, "Windows")))))
             ' The registry holds a percentage, so 100 gives full opacity and 80 gives 0.8.
-            Me.Opacity = CDbl(Val(RegGet("Pruhlednost", "100", "Konstanty")) / 100)
+            Me.Opacity = Val(RegGet("Pruhlednost", "100", "Konstanty")) / 100
             ' A missing key gives "3", ascending by column 3. Any column outside 2..3 falls back
             ' to 3 below.
             KontaktySetridPodle = CInt(Val(RegGet("KontaktyTridit", "3", "Konstanty"))) Mod 100
@@ -214,10 +214,10 @@ Partial Public Class frmClientDORMETOR
             KeyKrizek.SetImage_Enter = My.Resources.Res_Polozka.PB_krizek_Enter
             ' The column is matched by header text. If a header text changes, the stored name
             ' matches no column and the grid stays unsorted.
-            Dim stouston As String = RegGet("Call_NA_SortColumn", "", "Zobrazeni") 'sloupec Podle
+            Dim UlozenySloupec As String = RegGet("Call_NA_SortColumn", "", "Zobrazeni") 'sloupec Podle
             Dim i1 As Integer
             For i1 = 0 To DataGridView_CallNA.Columns.Count - 1
-                If DataGridView_CallNA.Columns(i1).HeaderText = stouston Then
+                If DataGridView_CallNA.Columns(i1).HeaderText = UlozenySloupec Then
                     ' IIf returns Object, hence the CInt/CType. "1" means ascending, any other
                     ' value descending, and a missing key defaults to ascending.
                     ' Under Mono the grid's Sort does nothing while the grid is empty, as it is here;

@@ -172,13 +172,11 @@ Partial Public Class frmClientDORMETOR
         TimerNET.Enabled = True
     End Sub
     Private Function Stop_Server() As Boolean
-        Dim Stav As Boolean
         ' Returns whatever DisConnect reports.
-        Stav = ClientSock.DisConnect()
-        Return Stav
+        Return ClientSock.DisConnect()
     End Function
     REM PRIHLASENI A ODHLASENI
-    Private Sub PrihlasitSeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_Prihlasitse.Click
+    Private Sub ToolStripMenuItem_Prihlasitse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_Prihlasitse.Click
         ' The menu item stays disabled while a login is in progress, so a second click cannot send
         ' a second login. It is enabled again only if the connection fails.
         ToolStripMenuItem_Prihlasitse.Enabled = False
@@ -202,7 +200,7 @@ Partial Public Class frmClientDORMETOR
             MsgBox(My.Resources.Resource1.NET_Fail, MsgBoxStyle.Critical, My.Resources.Resource1.NET_FailMsgTitle)
         End If
     End Sub
-    Private Sub OdhlásitSeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_Odhlasitse.Click
+    Private Sub ToolStripMenuItem_Odhlasitse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_Odhlasitse.Click
         Logout()
     End Sub
     ''----------------------- ODHLAS UZIVATELE -------------------------------

@@ -4,9 +4,8 @@ Partial Public Class frmClientDORMETOR
 
     Private Sub Vykonej()
         Dim p_Typ As String
-        Dim Prikaz As String
         Dim PrikazTEL As String
-        Dim Opravneni(40) As String
+        Dim Parametry(40) As String
         Dim Index As Integer
         Dim Index2 As Integer
         Dim c_Rows() As DataRow
@@ -14,16 +13,13 @@ Partial Public Class frmClientDORMETOR
         Dim These As DataRow
         ReceiveNETData = True
         Dim i As Integer
-        Dim NovyPrikaz As String
-        NovyPrikaz = ClientSock.GetData()
-        UdelejPrikaz = UdelejPrikaz & NovyPrikaz
+        UdelejPrikaz = UdelejPrikaz & ClientSock.GetData()
         Do While Len(UdelejPrikaz) > 5 AndAlso InStr(UdelejPrikaz, vbTab & vbCr) <> 0
             Index = InStr(UdelejPrikaz, vbTab & vbCr) + 1
             PrikazTEL = UdelejPrikaz.Substring(0, Index - 1)
             UdelejPrikaz = UdelejPrikaz.Substring(Index)
             If Not PrikazTEL.Substring(0, 4) = "TESC" Then
             End If
-            Prikaz = PrikazTEL
             p_Typ = PrikazTEL.Substring(0, 4)
             PrikazTEL = PrikazTEL.Substring(4)
             Dim counter As Integer
@@ -32,34 +28,32 @@ Partial Public Class frmClientDORMETOR
             Do While i <> 0
                 i = InStr(1, PrikazTEL, vbTab)
                 If i <> 0 Then
-                    Opravneni(counter) = PrikazTEL.Substring(0, i - 1)
+                    Parametry(counter) = PrikazTEL.Substring(0, i - 1)
                     PrikazTEL = PrikazTEL.Substring(i)
                     counter = counter + 1
                 End If
             Loop
-            Dim Fakta As Integer
-            For Fakta = counter To Opravneni.GetUpperBound(0)
-                Opravneni(Fakta) = ""
+            Dim IndexZbytku As Integer
+            For IndexZbytku = counter To Parametry.GetUpperBound(0)
+                Parametry(IndexZbytku) = ""
             Next
-            Dim PC_Pro_Vypis As String
-            PC_Pro_Vypis = Mpobocka
             Select Case p_Typ
                 Case "LOGC"
-                    If Val(Opravneni(0)) = 0 Then
-                        Typ_PBX = Opravneni(1)
+                    If Val(Parametry(0)) = 0 Then
+                        Typ_PBX = Parametry(1)
                         RegSet("Type", Typ_PBX, "PBXServer")
-                        Mpobocka = Opravneni(2) 'nastaveni cisla pobocky
-                        Verze_Server = Opravneni(3)
+                        Mpobocka = Parametry(2) 'nastaveni cisla pobocky
+                        Verze_Server = Parametry(3)
                         For Index = 4 To 13
-                            Module1.Opravneni(Index - 4) = IIf(CInt(Val(Opravneni(Index))) = 0, False, True)
+                            Module1.Opravneni(Index - 4) = IIf(CInt(Val(Parametry(Index))) = 0, False, True)
                         Next
                         Pravo_CentralniSeznam = Module1.Opravneni(0)
                         Pravo_VlastniSeznam = Module1.Opravneni(1)
-                        Zobrazeni = Val(Opravneni(14))
+                        Zobrazeni = Val(Parametry(14))
                         If Zobrazeni < 12345 Then Zobrazeni = 34521
                         If Verze_Server = Verze Then
                             RozhraniServer.Send("STAS")
-                            If Opravneni(18) = "1" Then 'uzivatel ma povoleny modul call center overview
+                            If Parametry(18) = "1" Then 'uzivatel ma povoleny modul call center overview
                                 CallSA_Modul = True
                                 If TabControl1.TabPages.Item("TabPage5") Is Nothing Then TabControl1.TabPages.Add(TabPage5)
                                 dt_CallNA.Clear()
@@ -75,7 +69,7 @@ Partial Public Class frmClientDORMETOR
                             If Module1.Opravneni(2) Then
                                 CALLModul = True
                                 If TabControl1.TabPages.Item("TabPage4") Is Nothing Then TabControl1.TabPages.Insert(3, TabPage4)
-                                SASkupiny = Opravneni(15)
+                                SASkupiny = Parametry(15)
                             Else
                                 CALLModul = False
                                 If TabControl1.TabPages.Item("TabPage4") IsNot Nothing Then
@@ -84,11 +78,11 @@ Partial Public Class frmClientDORMETOR
                             End If
                             If Module1.Opravneni(3) Then
                             End If
-                            If Len(Opravneni(16)) <> 0 Then
-                                Statni = Opravneni(16) 'statni(zakaz tlaceni) - nastaveni zobrazovanych Prefixu na lince
+                            If Len(Parametry(16)) <> 0 Then
+                                Statni = Parametry(16) 'statni(zakaz tlaceni) - nastaveni zobrazovanych Prefixu na lince
                             End If
-                            If Len(Opravneni(17)) <> 0 Then
-                                Max_IntPobocky = Val(Opravneni(17)) 'maximalni delka interniho cisla - jen tam kde jsou ustredny
+                            If Len(Parametry(17)) <> 0 Then
+                                Max_IntPobocky = Val(Parametry(17)) 'maximalni delka interniho cisla - jen tam kde jsou ustredny
                             End If
 
                             Set_Menu(Typ_PBX)
@@ -116,71 +110,71 @@ Partial Public Class frmClientDORMETOR
                         Else
                             CMD_Login_Stav = 2
                             Mpobocka = ""
-                            MsgBox("Nesouhlasí verze CTI Serveru (" & Verze_Server & ") s verzí CTI klienta (" & Verze & ")." & Chr(13) & Chr(10) & "Nainstalujte prosím správnou verzi klienta.", 16, "Nesouhlasí verze")
+                            MsgBox("Nesouhlasí verze CTI Serveru (" & Verze_Server & ") s verzí CTI klienta (" & Verze & ")." & vbCrLf & "Nainstalujte prosím správnou verzi klienta.", MsgBoxStyle.Critical, "Nesouhlasí verze")
                             NoLogin()
                         End If
                     Else
                         CMD_Login_Stav = 2
                         Mpobocka = ""
-                        MsgBox("Zadali jste chybné jméno nebo heslo pro přihlášení.", 16, "Chybné přihlášení")
+                        MsgBox("Zadali jste chybné jméno nebo heslo pro přihlášení.", MsgBoxStyle.Critical, "Chybné přihlášení")
                         NoLogin()
                     End If
                 Case "STOC"
-                    If Val(Opravneni(0)) = 0 Then
+                    If Val(Parametry(0)) = 0 Then
                         Mpobocka = ""
                     End If
                     NoLogin()
                     NotifyIcon1.Text = Me.Text
                 Case "PWDC"
-                    If Val(Opravneni(0)) = 0 Then
-                        MsgBox("Vaše heslo bylo změněno.", 64, "Změna hesla")
+                    If Val(Parametry(0)) = 0 Then
+                        MsgBox("Vaše heslo bylo změněno.", MsgBoxStyle.Information, "Změna hesla")
                     Else
-                        MsgBox("Vaše heslo nebylo změněno.", 16, "Změna hesla")
+                        MsgBox("Vaše heslo nebylo změněno.", MsgBoxStyle.Critical, "Změna hesla")
                     End If
                 Case "ZKRC"
                     'zkratky
                     If dt_Key.Rows.Count = 12 Then
                         For Index = 0 To 11
-                            dt_Key.Rows.Item(Index).Item(0) = Opravneni(Index * 3)
-                            dt_Key.Rows.Item(Index).Item(2) = CInt(Val(Opravneni(Index * 3 + 1)))
-                            dt_Key.Rows.Item(Index).Item(1) = CType(CInt(Val(Opravneni(Index * 3 + 1))), Keys).ToString
-                            dt_Key.Rows.Item(Index).Item(3) = IIf((CInt(Val(Opravneni(Index * 3 + 2))) And 1) = 0, False, True)
-                            dt_Key.Rows.Item(Index).Item(4) = IIf((CInt(Val(Opravneni(Index * 3 + 2))) And 2) = 0, False, True)
-                            dt_Key.Rows.Item(Index).Item(5) = IIf((CInt(Val(Opravneni(Index * 3 + 2))) And 4) = 0, False, True)
-                            dt_Key.Rows.Item(Index).Item(6) = IIf((CInt(Val(Opravneni(Index * 3 + 2))) And 8) = 0, False, True)
+                            dt_Key.Rows.Item(Index).Item(0) = Parametry(Index * 3)
+                            dt_Key.Rows.Item(Index).Item(2) = CInt(Val(Parametry(Index * 3 + 1)))
+                            dt_Key.Rows.Item(Index).Item(1) = CType(CInt(Val(Parametry(Index * 3 + 1))), Keys).ToString
+                            dt_Key.Rows.Item(Index).Item(3) = IIf((CInt(Val(Parametry(Index * 3 + 2))) And MOD_ALT) = 0, False, True)
+                            dt_Key.Rows.Item(Index).Item(4) = IIf((CInt(Val(Parametry(Index * 3 + 2))) And MOD_CONTROL) = 0, False, True)
+                            dt_Key.Rows.Item(Index).Item(5) = IIf((CInt(Val(Parametry(Index * 3 + 2))) And MOD_SHIFT) = 0, False, True)
+                            dt_Key.Rows.Item(Index).Item(6) = IIf((CInt(Val(Parametry(Index * 3 + 2))) And MOD_WIN) = 0, False, True)
                         Next
                         RegisterKeyShort()
                     End If
                 Case "SEF2", "SEN2", "SEL2", "SEI2" 'SEzNam
-                    If Opravneni(1) = Mpobocka Or Opravneni(1) = "" Then
+                    If Parametry(1) = Mpobocka Or Parametry(1) = "" Then
                         If p_Typ = "SEF2" Then TemplateListBox1.DataSource = Nothing
-                        c_Rows = dt_Contacts.Select("IndexAppl = '" & Opravneni(8).Trim & "' AND Typ='" & Opravneni(0).Trim & "'")
+                        c_Rows = dt_Contacts.Select("IndexAppl = '" & Parametry(8).Trim & "' AND Typ='" & Parametry(0).Trim & "'")
                         If c_Rows.Count = 0 Then
                             novy_radek = dt_Contacts.NewRow
                             novy_radek.Item("Index") = dt_Contacts.Rows.Count.ToString.Trim
-                            novy_radek.Item("IndexAppl") = Opravneni(8).Trim
-                            novy_radek.Item("Typ") = Opravneni(0)
-                            novy_radek.Item("Skupina") = Opravneni(3).Trim
-                            novy_radek.Item("NamePhone") = Opravneni(2).Trim
-                            novy_radek.Item("TelephoneNumber") = Opravneni(4).Trim
-                            novy_radek.Item("Mobile") = Opravneni(5).Trim
-                            novy_radek.Item("HomePHone") = Opravneni(6).Trim
-                            novy_radek.Item("Other") = Opravneni(7).Trim
-                            novy_radek.Item("OtherSearch") = ZbavSePolozek(Opravneni(7).Trim)
+                            novy_radek.Item("IndexAppl") = Parametry(8).Trim
+                            novy_radek.Item("Typ") = Parametry(0)
+                            novy_radek.Item("Skupina") = Parametry(3).Trim
+                            novy_radek.Item("NamePhone") = Parametry(2).Trim
+                            novy_radek.Item("TelephoneNumber") = Parametry(4).Trim
+                            novy_radek.Item("Mobile") = Parametry(5).Trim
+                            novy_radek.Item("HomePHone") = Parametry(6).Trim
+                            novy_radek.Item("Other") = Parametry(7).Trim
+                            novy_radek.Item("OtherSearch") = ZbavSePolozek(Parametry(7).Trim)
                             dt_Contacts.Rows.Add(novy_radek)
                             novy_radek = Nothing
                         Else
                             For Index = 0 To c_Rows.GetUpperBound(0)
                                 c_Rows(Index).BeginEdit()
-                                c_Rows(Index).Item("IndexAppl") = Opravneni(8).Trim
-                                c_Rows(Index).Item("Typ") = Opravneni(0)
-                                c_Rows(Index).Item("Skupina") = Opravneni(3).Trim
-                                c_Rows(Index).Item("NamePhone") = Opravneni(2).Trim
-                                c_Rows(Index).Item("TelephoneNumber") = Opravneni(4).Trim
-                                c_Rows(Index).Item("Mobile") = Opravneni(5).Trim
-                                c_Rows(Index).Item("HomePHone") = Opravneni(6).Trim
-                                c_Rows(Index).Item("Other") = Opravneni(7).Trim
-                                c_Rows(Index).Item("OtherSearch") = ZbavSePolozek(Opravneni(7).Trim)
+                                c_Rows(Index).Item("IndexAppl") = Parametry(8).Trim
+                                c_Rows(Index).Item("Typ") = Parametry(0)
+                                c_Rows(Index).Item("Skupina") = Parametry(3).Trim
+                                c_Rows(Index).Item("NamePhone") = Parametry(2).Trim
+                                c_Rows(Index).Item("TelephoneNumber") = Parametry(4).Trim
+                                c_Rows(Index).Item("Mobile") = Parametry(5).Trim
+                                c_Rows(Index).Item("HomePHone") = Parametry(6).Trim
+                                c_Rows(Index).Item("Other") = Parametry(7).Trim
+                                c_Rows(Index).Item("OtherSearch") = ZbavSePolozek(Parametry(7).Trim)
                                 c_Rows(Index).EndEdit()
                             Next
                         End If
@@ -195,8 +189,8 @@ Partial Public Class frmClientDORMETOR
                         If p_Typ = "SEL2" Or p_Typ = "SEI2" Then dt_Contacts.AcceptChanges()
                     End If
                 Case "SED2" 'Smazani polozky
-                    If Opravneni(0) = "0" Then
-                        c_Rows = dt_Contacts.Select("IndexAppl = '" & Opravneni(1).Trim & "' AND Index='" & Opravneni(2).Trim & "'")
+                    If Parametry(0) = "0" Then
+                        c_Rows = dt_Contacts.Select("IndexAppl = '" & Parametry(1).Trim & "' AND Index='" & Parametry(2).Trim & "'")
                         If c_Rows.Count = 1 Then
                             For Index = 0 To c_Rows.GetUpperBound(0)
                                 c_Rows(Index).Delete()
@@ -204,14 +198,14 @@ Partial Public Class frmClientDORMETOR
                             dt_Contacts.AcceptChanges()
                         End If
                     Else
-                        MsgBox("Položku se nepovedlo smazat. Proveďte prosím obnovu seznamu.", 16, "Položka nesmazána")
+                        MsgBox("Položku se nepovedlo smazat. Proveďte prosím obnovu seznamu.", MsgBoxStyle.Critical, "Položka nesmazána")
                     End If
                 Case "POS2" 'Zmena cisla pobocky
-                    c_Rows = dt_Contacts.Select("TelephoneNumber='" & Opravneni(0).Trim & "'")
+                    c_Rows = dt_Contacts.Select("TelephoneNumber='" & Parametry(0).Trim & "'")
                     If c_Rows.Count <> 0 Then
                         For Index = 0 To c_Rows.GetUpperBound(0)
                             c_Rows(Index).BeginEdit()
-                            c_Rows(Index).Item("Status") = Opravneni(1).Trim
+                            c_Rows(Index).Item("Status") = Parametry(1).Trim
                             c_Rows(Index).EndEdit()
                             c_Rows(Index).AcceptChanges()
                             Dim r As Rectangle
@@ -226,11 +220,11 @@ Partial Public Class frmClientDORMETOR
 
                     End If
                     If CALLModul Then
-                        c_Rows = dt_Call_SA.Select("TelephoneNumber='" & Opravneni(0).Trim & "'")
+                        c_Rows = dt_Call_SA.Select("TelephoneNumber='" & Parametry(0).Trim & "'")
                         If c_Rows.Count <> 0 Then
                             For Index = 0 To c_Rows.GetUpperBound(0)
                                 c_Rows(Index).BeginEdit()
-                                c_Rows(Index).Item("StavPob") = Opravneni(1).Trim
+                                c_Rows(Index).Item("StavPob") = Parametry(1).Trim
                                 c_Rows(Index).EndEdit()
                                 c_Rows(Index).AcceptChanges()
                                 Dim r As Rectangle
@@ -246,8 +240,8 @@ Partial Public Class frmClientDORMETOR
                     End If
                 Case "POA2" 'status pro ACDA ve smysl vsechny polozky
                     'Vlastni
-                    Dim OpravneniOneLine(Opravneni.GetUpperBound(0)) As String
-                    OpravneniOneLine = Opravneni(0).Split(Chr(11))
+                    Dim OpravneniOneLine(Parametry.GetUpperBound(0)) As String
+                    OpravneniOneLine = Parametry(0).Split(ControlChars.VerticalTab)
                     If frmSendMsg.Visible Then frmSendMsg.CheckedListBox1.Items.Clear()
                     For Each s As String In OpravneniOneLine
                         If Len(s) <> 0 Then
@@ -263,24 +257,24 @@ Partial Public Class frmClientDORMETOR
                         End If
                     Next
                 Case "SEE2", "SEW2" 'Editace skupiny - Vlastni
-                    c_Rows = dt_Contacts.Select("Index='" & Opravneni(0).Trim & "'")
+                    c_Rows = dt_Contacts.Select("Index='" & Parametry(0).Trim & "'")
                     If c_Rows.Count = 1 Then
                         c_Rows(0).BeginEdit()
-                        c_Rows(0).Item("IndexAppl") = Opravneni(1).Trim
+                        c_Rows(0).Item("IndexAppl") = Parametry(1).Trim
                         c_Rows(0).EndEdit()
                         c_Rows(0).AcceptChanges()
                     End If
                 Case "POB2" 'Zmena Nerusit
-                    NerušitToolStripMenuItem.Checked = IIf(Val(Opravneni(0)) = 1, True, False)
+                    NerušitToolStripMenuItem.Checked = IIf(Val(Parametry(0)) = 1, True, False)
                 Case "POC2" 'Zmena HL.SCHR
-                    HlasováSchránkaToolStripMenuItem.Checked = IIf(Val(Opravneni(0)) = 1, True, False)
+                    HlasováSchránkaToolStripMenuItem.Checked = IIf(Val(Parametry(0)) = 1, True, False)
                 Case "POH2" 'Zmena Ztlum MIC
-                    ZtlumitMicrofonToolStripMenuItem.Checked = IIf(Val(Opravneni(0)) = 1, True, False)
+                    ZtlumitMicrofonToolStripMenuItem.Checked = IIf(Val(Parametry(0)) = 1, True, False)
                 Case "POV2" 'Presmerovani hovoru
-                    Presmerovani = Opravneni(0)
+                    Presmerovani = Parametry(0)
                     frmForward.Init()
                 Case "SAJ2"
-                    Dim OpravneniOneLine() As String = Opravneni(0).Split(";") 'Jednotlive pobocky
+                    Dim OpravneniOneLine() As String = Parametry(0).Split(";") 'Jednotlive pobocky
                     For Index = 2 To OpravneniOneLine.Count - 1
                         If Len(OpravneniOneLine(index)) <> 0 Then
                             c_Rows = dt_Contacts.Select("TelephoneNumber='" & OpravneniOneLine(index) & "'") 'zda patri do vlastniho seznamu
@@ -305,11 +299,11 @@ Partial Public Class frmClientDORMETOR
                     TemplateListBox4.DataSource = DataCall_SA
                 Case "POK2" 'Zobrazit stav pobocek
                     If CALLModul Then
-                        c_Rows = dt_Call_SA.Select("TelephoneNumber='" & Opravneni(0).Trim & "'")
+                        c_Rows = dt_Call_SA.Select("TelephoneNumber='" & Parametry(0).Trim & "'")
                         If c_Rows.Count <> 0 Then
                             For Index = 0 To c_Rows.GetUpperBound(0)
                                 c_Rows(Index).BeginEdit()
-                                c_Rows(Index).Item("StavSA") = Opravneni(1).Trim
+                                c_Rows(Index).Item("StavSA") = Parametry(1).Trim
                                 c_Rows(Index).EndEdit()
                                 c_Rows(Index).AcceptChanges()
                                 Dim r As Rectangle
@@ -324,33 +318,33 @@ Partial Public Class frmClientDORMETOR
                         End If
                     End If
                 Case "SAP2"
-                    c_Rows = dt_Call_Fronta.Select("Index='" & Opravneni(0) & "'")
+                    c_Rows = dt_Call_Fronta.Select("Index='" & Parametry(0) & "'")
                     If c_Rows.Count <> 0 Then
-                        If Opravneni(1) = "2" Then
+                        If Parametry(1) = "2" Then
                             For Each These In c_Rows
                                 These.Delete()
                             Next
                             dt_Call_Fronta.AcceptChanges()
                         End If
-                        If Opravneni(1) = "3" Then
+                        If Parametry(1) = "3" Then
                             For Each These In c_Rows
-                                These.Item("Call_Typ") = Opravneni(5)
-                                These.Item("SkupinaSA") = Opravneni(2)
-                                These.Item("NamePhone") = Opravneni(3) & " " & Opravneni(6)
-                                These.Item("TelephoneNumber") = Opravneni(3)
-                                These.Item("ForwardTo") = Opravneni(4)
+                                These.Item("Call_Typ") = Parametry(5)
+                                These.Item("SkupinaSA") = Parametry(2)
+                                These.Item("NamePhone") = Parametry(3) & " " & Parametry(6)
+                                These.Item("TelephoneNumber") = Parametry(3)
+                                These.Item("ForwardTo") = Parametry(4)
                             Next
                             dt_Call_Fronta.AcceptChanges()
                         End If
                     Else
-                        If Opravneni(1) = "1" Then
+                        If Parametry(1) = "1" Then
                             Dim Radek_Fronta As DataRow
                             Radek_Fronta = dt_Call_Fronta.NewRow
-                            Radek_Fronta.Item("Index") = Opravneni(0)
-                            Radek_Fronta.Item("Call_Typ") = Opravneni(5)
-                            Radek_Fronta.Item("SkupinaSA") = Opravneni(2)
-                            Radek_Fronta.Item("NamePhone") = Opravneni(3) & " " & Opravneni(6)
-                            Radek_Fronta.Item("TelephoneNumber") = Opravneni(3)
+                            Radek_Fronta.Item("Index") = Parametry(0)
+                            Radek_Fronta.Item("Call_Typ") = Parametry(5)
+                            Radek_Fronta.Item("SkupinaSA") = Parametry(2)
+                            Radek_Fronta.Item("NamePhone") = Parametry(3) & " " & Parametry(6)
+                            Radek_Fronta.Item("TelephoneNumber") = Parametry(3)
                             Radek_Fronta.Item("ForwardTo") = ""
                             dt_Call_Fronta.Rows.Add(Radek_Fronta)
                         End If
@@ -362,15 +356,15 @@ Partial Public Class frmClientDORMETOR
                     End If
                     Novy_Radek = dt_Contacts.NewRow
                     Novy_Radek.Item("Index") = dt_Contacts.Rows.Count.ToString.Trim
-                    Novy_Radek.Item("IndexAppl") = Opravneni(10).Trim
+                    Novy_Radek.Item("IndexAppl") = Parametry(10).Trim
                     Novy_Radek.Item("Typ") = 4
-                    Novy_Radek.Item("Skupina") = Opravneni(1).Trim
-                    Novy_Radek.Item("NamePhone") = Opravneni(0).Trim
-                    Novy_Radek.Item("TelephoneNumber") = Opravneni(5).Trim
-                    Novy_Radek.Item("Mobile") = Opravneni(6).Trim
-                    Novy_Radek.Item("HomePHone") = Opravneni(7).Trim
-                    Novy_Radek.Item("Other") = IIf(Len(Opravneni(2)) <> 0, "Adresa=" & Opravneni(2) & Chr(11), "").ToString & IIf(Len(Opravneni(3)) <> 0, "Město=" & Opravneni(3) & Chr(11), "").ToString & IIf(Len(Opravneni(4)) <> 0, "PSČ=" & Opravneni(4) & Chr(11), "").ToString & IIf(Len(Opravneni(8)) <> 0, "E-mail=" & Opravneni(8) & Chr(11), "").ToString & _
-                            IIf(Len(Opravneni(9)) <> 0, "Poznámka=" & Opravneni(9) & Chr(11), "").ToString
+                    Novy_Radek.Item("Skupina") = Parametry(1).Trim
+                    Novy_Radek.Item("NamePhone") = Parametry(0).Trim
+                    Novy_Radek.Item("TelephoneNumber") = Parametry(5).Trim
+                    Novy_Radek.Item("Mobile") = Parametry(6).Trim
+                    Novy_Radek.Item("HomePHone") = Parametry(7).Trim
+                    Novy_Radek.Item("Other") = IIf(Len(Parametry(2)) <> 0, "Adresa=" & Parametry(2) & ControlChars.VerticalTab, "").ToString & IIf(Len(Parametry(3)) <> 0, "Město=" & Parametry(3) & ControlChars.VerticalTab, "").ToString & IIf(Len(Parametry(4)) <> 0, "PSČ=" & Parametry(4) & ControlChars.VerticalTab, "").ToString & IIf(Len(Parametry(8)) <> 0, "E-mail=" & Parametry(8) & ControlChars.VerticalTab, "").ToString & _
+                            IIf(Len(Parametry(9)) <> 0, "Poznámka=" & Parametry(9) & ControlChars.VerticalTab, "").ToString
                     Novy_Radek.Item("OtherSearch") = ZbavSePolozek(Novy_Radek.Item("Other").ToString)
                     dt_Contacts.Rows.Add(Novy_Radek)
                     Novy_Radek = Nothing
@@ -382,23 +376,23 @@ Partial Public Class frmClientDORMETOR
                     If p_Typ = "SAMC" Then
                         TemplateListBox2.DataSource = Nothing
                     End If
-                    If Opravneni(2) = Mpobocka Then
-                        c_Rows = dt_History.Select("IndexAppl = '" & Opravneni(12) & "'")
+                    If Parametry(2) = Mpobocka Then
+                        c_Rows = dt_History.Select("IndexAppl = '" & Parametry(12) & "'")
                         If c_Rows.Count = 0 Then
                             novy_radek = dt_History.NewRow
                             novy_radek.Item("Index") = dt_History.Rows.Count
-                            novy_radek.Item("IndexAppl") = Opravneni(12)
-                            novy_radek.Item("Typ") = Opravneni(0)
-                            novy_radek.Item("Zacatek") = LAN_Date(Opravneni(3))
-                            novy_radek.Item("Delka") = PrevedCisloNaCas(Opravneni(4))
-                            novy_radek.Item("NamePhone") = Opravneni(5)
-                            novy_radek.Item("TelephoneNumber") = Opravneni(1)
-                            novy_radek.Item("Other") = IIf(Len(Opravneni(6)) <> 0, "Organizace=" & Opravneni(6) & Chr(11), "").ToString & _
-                             IIf(Len(Opravneni(7)) <> 0, "Adresa=" & Opravneni(7) & Chr(11), "").ToString & _
-                             IIf(Len(Opravneni(8)) <> 0, "Město=" & Opravneni(8) & Chr(11), "").ToString & _
-                             IIf(Len(Opravneni(9)) <> 0, "PSČ=" & Opravneni(9) & Chr(11), "").ToString & _
-                             IIf(Len(Opravneni(10)) <> 0, "E-mail=" & Opravneni(10) & Chr(11), "").ToString & _
-                             IIf(Len(Opravneni(11)) <> 0, "Poznámka=" & Opravneni(11) & Chr(11), "").ToString
+                            novy_radek.Item("IndexAppl") = Parametry(12)
+                            novy_radek.Item("Typ") = Parametry(0)
+                            novy_radek.Item("Zacatek") = LAN_Date(Parametry(3))
+                            novy_radek.Item("Delka") = PrevedCisloNaCas(Parametry(4))
+                            novy_radek.Item("NamePhone") = Parametry(5)
+                            novy_radek.Item("TelephoneNumber") = Parametry(1)
+                            novy_radek.Item("Other") = IIf(Len(Parametry(6)) <> 0, "Organizace=" & Parametry(6) & ControlChars.VerticalTab, "").ToString & _
+                             IIf(Len(Parametry(7)) <> 0, "Adresa=" & Parametry(7) & ControlChars.VerticalTab, "").ToString & _
+                             IIf(Len(Parametry(8)) <> 0, "Město=" & Parametry(8) & ControlChars.VerticalTab, "").ToString & _
+                             IIf(Len(Parametry(9)) <> 0, "PSČ=" & Parametry(9) & ControlChars.VerticalTab, "").ToString & _
+                             IIf(Len(Parametry(10)) <> 0, "E-mail=" & Parametry(10) & ControlChars.VerticalTab, "").ToString & _
+                             IIf(Len(Parametry(11)) <> 0, "Poznámka=" & Parametry(11) & ControlChars.VerticalTab, "").ToString
                             novy_radek.Item("OtherSearch") = ZbavSePolozek(novy_radek.Item("Other").ToString)
                             dt_History.Rows.Add(novy_radek)
                             If TemplateListBox2.DataSource IsNot Nothing Then
@@ -472,16 +466,16 @@ Partial Public Class frmClientDORMETOR
                     TemplateListBox2.Invalidate()
                 Case "STAC" 'status pobocky
                     If Len(Mpobocka) <> 0 Then
-                        If AktStavPobocky <> Val(Opravneni(1)) Then
+                        If AktStavPobocky <> Val(Parametry(1)) Then
                             RozhraniServer.VymazIS()
                         End If
-                        If AktStavPobocky <> 3 And Val(Opravneni(0)) = 3 And IIf(RegGet("Minimalizuj", "0", "Konstanty") = "0", False, True) Then
+                        If AktStavPobocky <> S03_idleState And Val(Parametry(0)) = S03_idleState And IIf(RegGet("Minimalizuj", "0", "Konstanty") = "0", False, True) Then
                             Skryj()
                         End If
-                        If AktStavPobocky = 3 And Val(Opravneni(0)) = 4 And IIf(RegGet("Zvednout", "0", "Konstanty") = "0", False, True) Then
+                        If AktStavPobocky = S03_idleState And Val(Parametry(0)) = S04_dialState And IIf(RegGet("Zvednout", "0", "Konstanty") = "0", False, True) Then
                             Zobraz()
                         End If
-                        If Val(Opravneni(0)) <= 13 Or Val(Opravneni(0)) = 888 Then AktStavPobocky = Val(Opravneni(0))
+                        If Val(Parametry(0)) <= 13 Or Val(Parametry(0)) = 888 Then AktStavPobocky = Val(Parametry(0))
                     Else
                         AktStavPobocky = 888
                     End If
@@ -489,7 +483,7 @@ Partial Public Class frmClientDORMETOR
                     'Zmena stavu pobocky
                 Case "ISIC"
                     If Len(Mpobocka) <> 0 Then
-                        RozhraniServer.SetInConferenceInStridaniSetInPridrzeniInAktKonference(Opravneni(0), Opravneni(1), Opravneni(2), IIf(Val(Opravneni(3)) = 1, True, False))
+                        RozhraniServer.SetInConferenceInStridaniSetInPridrzeniInAktKonference(Parametry(0), Parametry(1), Parametry(2), IIf(Val(Parametry(3)) = 1, True, False))
                         ZmenaStavuPobocky(AktStavPobocky)
                         'Zmena Stavu pobocky
                     Else
@@ -502,31 +496,31 @@ Partial Public Class frmClientDORMETOR
                         End If
                     End If
                     If IIf(RegGet("ZobrOznamOblast", "1", "Konstanty") = "0", False, True) And IIf(RegGet("ZobrBublina", "1", "Konstanty") = "0", False, True) Then
-                        NotifyIcon1.BalloonTipText = Opravneni(0)
+                        NotifyIcon1.BalloonTipText = Parametry(0)
                         NotifyIcon1.ShowBalloonTip(10000)
                     End If
-                    UserDisplay.DisplayText = Opravneni(0)
-                    If Len(Opravneni(1)) <> 0 And CALLModul Then
-                        RozhraniServer.Send("CALS" & Opravneni(1))
+                    UserDisplay.DisplayText = Parametry(0)
+                    If Len(Parametry(1)) <> 0 And CALLModul Then
+                        RozhraniServer.Send("CALS" & Parametry(1))
                     End If
                 Case "CALC" 'Potvrzeni otevreni call okna s pobockou
                     If Len(Mpobocka) <> 0 Then
-                        If Val(Opravneni(0)) <> 0 And CALLModul Then
+                        If Val(Parametry(0)) <> 0 And CALLModul Then
                             For Index = 0 To 9
                                 If OknaCall(Index).ID = 0 Then
                                     OknaCall(Index).Frm = New frmCall
-                                    OknaCall(Index).ID = Val(Opravneni(0))
+                                    OknaCall(Index).ID = Val(Parametry(0))
 
                                     OknaCall(Index).Frm.Show()
-                                    OknaCall(Index).Frm.Text = "Nová událost (" & Opravneni(1) & " - " & Opravneni(2) & ")"
-                                    OknaCall(Index).Frm.ID = Val(Opravneni(0))
+                                    OknaCall(Index).Frm.Text = "Nová událost (" & Parametry(1) & " - " & Parametry(2) & ")"
+                                    OknaCall(Index).Frm.ID = Val(Parametry(0))
                                     OknaCall(Index).Frm.Ind_I = Index
 
-                                    OknaCall(Index).Frm.TxtIdent0.Text = Opravneni(1)
-                                    OknaCall(Index).Frm.TxtIdent1.Text = Opravneni(2)
-                                    OknaCall(Index).Frm.TxtIdent2.Text = Nahrad_CRLF(Opravneni(4), ",")
-                                    OknaCall(Index).Frm.TxtIdent3.Text = Opravneni(5)
-                                    OknaCall(Index).Frm.RTBInfo.Text = Opravneni(6)
+                                    OknaCall(Index).Frm.TxtIdent0.Text = Parametry(1)
+                                    OknaCall(Index).Frm.TxtIdent1.Text = Parametry(2)
+                                    OknaCall(Index).Frm.TxtIdent2.Text = Nahrad_CRLF(Parametry(4), ",")
+                                    OknaCall(Index).Frm.TxtIdent3.Text = Parametry(5)
+                                    OknaCall(Index).Frm.RTBInfo.Text = Parametry(6)
                                     OknaCall(Index).Frm.RTBInfo.SelectionStart = OknaCall(Index).Frm.RTBInfo.TextLength
                                     OknaCall(Index).Frm.RTBInfo.ScrollToCaret()
                                     OknaCall(Index).Frm.RTBNew.Text = ""
@@ -538,46 +532,46 @@ Partial Public Class frmClientDORMETOR
                                 End If
                             Next
                             If Index = 10 Then
-                                MsgBox("Máte otevřeno příliš mnoho oken historie zákazníka", 16, "Otevřeno mnoho oken")
+                                MsgBox("Máte otevřeno příliš mnoho oken historie zákazníka", MsgBoxStyle.Critical, "Otevřeno mnoho oken")
                             End If
                         End If
                     End If
                 Case "CANC"
                     If Len(Mpobocka) <> 0 Then
-                        If Val(Opravneni(0)) = 0 Then
+                        If Val(Parametry(0)) = 0 Then
                             For Index = 0 To 9
-                                If (Val(Opravneni(1))) = OknaCall(Index).ID Then
-                                    If OknaCall(Index).Frm.Ind_I = Val(Opravneni(2)) Then
+                                If (Val(Parametry(1))) = OknaCall(Index).ID Then
+                                    If OknaCall(Index).Frm.Ind_I = Val(Parametry(2)) Then
                                         OknaCall(Index).Frm.Close()
                                         Exit For
                                     End If
                                 End If
                             Next
-                            If (Val(Opravneni(1))) = OknoSearch.ID Then
-                                RozhraniServer.Send("CDIS" & Opravneni(1))
+                            If (Val(Parametry(1))) = OknoSearch.ID Then
+                                RozhraniServer.Send("CDIS" & Parametry(1))
                             End If
                         End If
                     End If
                 Case "CHLC" 'zmena hlasky o nalezeni nejakeho vyhledaneho zaznamu...
                     If Len(Mpobocka) <> 0 Then
-                        frmSearch.GetFind(Opravneni(0), Opravneni(1))
+                        frmSearch.GetFind(Parametry(0), Parametry(1))
                     End If
                 Case "CDIC" 'Potvrzeni otevreni search okna
                     If Len(Mpobocka) <> 0 Then
-                        If Val(Opravneni(0)) <> 0 And CALLModul Then
+                        If Val(Parametry(0)) <> 0 And CALLModul Then
                             If OknoSearch.ID = 0 Then
                                 OknoSearch.Frm = New frmCall
                             End If
-                            OknoSearch.ID = Val(Opravneni(0))
+                            OknoSearch.ID = Val(Parametry(0))
                             OknoSearch.Frm.Show()
-                            CType(OknoSearch.Frm, frmCall).Text = "Vyhledat záznam - " & Opravneni(1) & " z " & Opravneni(2)
-                            OknoSearch.Frm.ID = Val(Opravneni(0))
+                            OknoSearch.Frm.Text = "Vyhledat záznam - " & Parametry(1) & " z " & Parametry(2)
+                            OknoSearch.Frm.ID = Val(Parametry(0))
                             OknoSearch.Frm.Ind_I = 888
-                            OknoSearch.Frm.TxtIdent0.Text = Opravneni(1)
-                            OknoSearch.Frm.TxtIdent1.Text = Opravneni(2)
-                            OknoSearch.Frm.TxtIdent2.Text = Nahrad_CRLF(Opravneni(4), ",")
-                            OknoSearch.Frm.TxtIdent3.Text = Opravneni(5)
-                            OknoSearch.Frm.RTBInfo.Text = Opravneni(6)
+                            OknoSearch.Frm.TxtIdent0.Text = Parametry(1)
+                            OknoSearch.Frm.TxtIdent1.Text = Parametry(2)
+                            OknoSearch.Frm.TxtIdent2.Text = Nahrad_CRLF(Parametry(4), ",")
+                            OknoSearch.Frm.TxtIdent3.Text = Parametry(5)
+                            OknoSearch.Frm.RTBInfo.Text = Parametry(6)
                             OknoSearch.Frm.RTBInfo.SelectionStart = OknoSearch.Frm.RTBInfo.TextLength
                             OknoSearch.Frm.RTBInfo.ScrollToCaret()
                             OknoSearch.Frm.RTBNew.Text = ""
@@ -591,41 +585,41 @@ Partial Public Class frmClientDORMETOR
                     If Len(RegGet("Konstanty", "", "CommandIN")) <> 0 Then
                         Dim cmd As String
                         cmd = RegGet("Konstanty", "", "CommandIN")
-                        cmd = cmd.Replace("%i", Regex.Replace(If(Opravneni(0), ""), "[&|<>^""%()!,;=\s]", ""))
+                        cmd = cmd.Replace("%i", Regex.Replace(If(Parametry(0), ""), "[&|<>^""%()!,;=\s]", ""))
                         cmd = cmd.Replace("%p", Regex.Replace(If(Mpobocka, ""), "[&|<>^""%()!,;=\s]", ""))
                         cmd = cmd.Replace("%t", Now.ToString)
                         Shell("cmd /c " + cmd, AppWinStyle.MinimizedFocus)
                     End If
                 Case "NAIC"
 
-                    c_Rows = dt_CallNA.Select("Index = " & Opravneni(0).Trim)
+                    c_Rows = dt_CallNA.Select("Index = " & Parametry(0).Trim)
                     If c_Rows.Count = 0 Then
                         novy_radek = dt_CallNA.NewRow
-                        novy_radek.Item("Index") = Opravneni(0)
-                        novy_radek.Item("Cas") = LAN_Date(Opravneni(1).Trim)
-                        novy_radek.Item("Pobocka") = Opravneni(2).Trim
-                        novy_radek.Item("Tel_Cislo") = Opravneni(3).Trim
-                        novy_radek.Item("Nazev") = Opravneni(4).Trim
-                        novy_radek.Item("MSN_Group") = Opravneni(5).Trim
-                        novy_radek.Item("Pocet_hovoru") = Opravneni(6).Trim
-                        novy_radek.Item("Cas_Aktualizace") = LAN_Date(Opravneni(7).Trim)
+                        novy_radek.Item("Index") = Parametry(0)
+                        novy_radek.Item("Cas") = LAN_Date(Parametry(1).Trim)
+                        novy_radek.Item("Pobocka") = Parametry(2).Trim
+                        novy_radek.Item("Tel_Cislo") = Parametry(3).Trim
+                        novy_radek.Item("Nazev") = Parametry(4).Trim
+                        novy_radek.Item("MSN_Group") = Parametry(5).Trim
+                        novy_radek.Item("Pocet_hovoru") = Parametry(6).Trim
+                        novy_radek.Item("Cas_Aktualizace") = LAN_Date(Parametry(7).Trim)
                         dt_CallNA.Rows.Add(novy_radek)
                         novy_radek = Nothing
                     Else
                         c_Rows(0).BeginEdit()
-                        c_Rows(0).Item("Index") = Opravneni(0).Trim
-                        c_Rows(0).Item("Cas") = LAN_Date(Opravneni(1).Trim)
-                        c_Rows(0).Item("Pobocka") = Opravneni(2).Trim
-                        c_Rows(0).Item("Tel_Cislo") = Opravneni(3).Trim
-                        c_Rows(0).Item("Nazev") = Opravneni(4).Trim
-                        c_Rows(0).Item("MSN_Group") = Opravneni(5).Trim
-                        c_Rows(0).Item("Pocet_Hovoru") = Opravneni(6).Trim
-                        c_Rows(0).Item("Cas_Aktualizace") = LAN_Date(Opravneni(7).Trim)
+                        c_Rows(0).Item("Index") = Parametry(0).Trim
+                        c_Rows(0).Item("Cas") = LAN_Date(Parametry(1).Trim)
+                        c_Rows(0).Item("Pobocka") = Parametry(2).Trim
+                        c_Rows(0).Item("Tel_Cislo") = Parametry(3).Trim
+                        c_Rows(0).Item("Nazev") = Parametry(4).Trim
+                        c_Rows(0).Item("MSN_Group") = Parametry(5).Trim
+                        c_Rows(0).Item("Pocet_Hovoru") = Parametry(6).Trim
+                        c_Rows(0).Item("Cas_Aktualizace") = LAN_Date(Parametry(7).Trim)
                         c_Rows(0).EndEdit()
                     End If
                     DataGridView_CallNA.Columns.Item("Index").Visible = False
                 Case "NADC"
-                    c_Rows = dt_CallNA.Select("Index = " & Opravneni(0).Trim)
+                    c_Rows = dt_CallNA.Select("Index = " & Parametry(0).Trim)
                     If c_Rows.Count <> 0 Then
                         c_Rows(0).Delete()
                     End If

@@ -36,10 +36,10 @@ Partial Public Class frmClientDORMETOR
     ''' counts any non-empty string as true.
     ''' </summary>
     Private Sub ZmenaStavuPobocky(ByVal Stav As Integer)
-        Dim stav_00 As String = My.Resources.Resource1.Stav_All
+        Dim PrefixStavu As String = My.Resources.Resource1.Stav_All
         Select Case Stav
             Case 0
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_00
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_00
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -54,7 +54,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_Konference.Enabled = False
                 ToolStripMenuItem_VolaniZpet.Enabled = False
             Case 1
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_01
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_01
                 MyButton_Zeleny.Enabled = True
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -69,7 +69,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_VolaniZpet.Enabled = False
                 Timer_ISIS.Enabled = False
             Case 2
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_02
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_02
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -90,7 +90,7 @@ Partial Public Class frmClientDORMETOR
                     ToolStripMenuItem_Konference.Enabled = False
                 End If
             Case 3
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_03
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_03
                 MyButton_Zeleny.Enabled = True
                 MyButton_Cerveny.Enabled = False
                 ' Only the idle state clears the middle button's images, text and the dialled
@@ -118,7 +118,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_VolaniZpet.Enabled = False
                 Timer_ISIS.Enabled = False
             Case 4
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_04
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_04
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = True
@@ -133,7 +133,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_VolaniZpet.Enabled = False
                 Timer_ISIS.Enabled = False
             Case 5
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_05
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_05
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -148,7 +148,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_VolaniZpet.Enabled = True
                 Timer_ISIS.Enabled = False
             Case 6
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_06
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_06
                 MyButton_Zeleny.Enabled = True
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = True
@@ -162,7 +162,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_Konference.Enabled = False
                 ToolStripMenuItem_VolaniZpet.Enabled = False
             Case 7
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_07
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_07
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -177,7 +177,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_VolaniZpet.Enabled = False
                 Timer_ISIS.Enabled = False
             Case 8
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_08
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_08
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -221,11 +221,11 @@ Partial Public Class frmClientDORMETOR
                     End If
                 End If
             Case 9
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_09
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_09
             Case 10
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_10
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_10
             Case 11
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_11
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_11
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -256,9 +256,9 @@ Partial Public Class frmClientDORMETOR
                     End If
                 End If
             Case 12
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_12
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_12
             Case 888
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_888
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_888
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = False
                 ToolStripMenuItem_OdchoziHovor.Enabled = False
@@ -273,7 +273,7 @@ Partial Public Class frmClientDORMETOR
                 ToolStripMenuItem_VolaniZpet.Enabled = False
                 Timer_ISIS.Enabled = False
             Case 13
-                ToolStripStatusTelefon.Text = stav_00 + My.Resources.Resource1.Stav_13
+                ToolStripStatusTelefon.Text = PrefixStavu + My.Resources.Resource1.Stav_13
 
                 MyButton_Zeleny.Enabled = False
                 MyButton_Cerveny.Enabled = True
@@ -298,7 +298,7 @@ Partial Public Class frmClientDORMETOR
     Private Sub TextBox_Filtr_TelefonniSeznam_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_Filtr_TelefonniSeznam.TextChanged
         ' With the default "0" the match is anchored at the start of each field. Any other value
         ' adds a leading "*", so the text may appear anywhere.
-        Dim Cernamisto_Filtr As Boolean = IIf(RegGet("HledejOdKontakty", "0", "Konstanty") = "0", False, True)
+        Dim HledatKdekoli As Boolean = IIf(RegGet("HledejOdKontakty", "0", "Konstanty") = "0", False, True)
         ' Nothing is filtered until DataC exists and reports IsInitialized.
         If DataC IsNot Nothing Then
             If DataC.IsInitialized Then
@@ -316,22 +316,22 @@ Partial Public Class frmClientDORMETOR
                     ' Filtr_TelefonniSeznam joins it with the group and type clauses using AND.
                     ' With the anywhere option and "Nov", each field gets LIKE '*Nov*'.
                     Filter_Vyber = "( NamePhone LIKE '" & _
-                                   IIf(Cernamisto_Filtr, "*", "").ToString & _
+                                   IIf(HledatKdekoli, "*", "").ToString & _
                                    Hledany & _
                                    "*' OR TelephoneNumber LIKE '" & _
-                                   IIf(Cernamisto_Filtr, "*", "").ToString & _
+                                   IIf(HledatKdekoli, "*", "").ToString & _
                                    Hledany & _
                                    "*' OR Mobile LIKE '" & _
-                                   IIf(Cernamisto_Filtr, "*", "").ToString & _
+                                   IIf(HledatKdekoli, "*", "").ToString & _
                                    Hledany & _
                                    "*' OR HomePhone LIKE '" & _
-                                   IIf(Cernamisto_Filtr, "*", "").ToString & _
+                                   IIf(HledatKdekoli, "*", "").ToString & _
                                    Hledany & _
                                    "*' OR Skupina LIKE '" & _
-                                   IIf(Cernamisto_Filtr, "*", "").ToString & _
+                                   IIf(HledatKdekoli, "*", "").ToString & _
                                    Hledany & _
                                    "*' OR OtherSearch LIKE '" & _
-                                   IIf(Cernamisto_Filtr, "*", "").ToString & _
+                                   IIf(HledatKdekoli, "*", "").ToString & _
                                    Hledany & "*' )"
                     TextBox_Filtr_TelefonniSeznam.BackColor = Color.LightPink
                 End If
@@ -362,8 +362,8 @@ Partial Public Class frmClientDORMETOR
                     If row.RowState = DataRowState.Added Or row.RowState = DataRowState.Modified Or row.RowState = DataRowState.Unchanged Then
                         ' The lookup uses the trimmed text, so a group is added only once,
                         ' whatever spaces surround it in the row.
-                        Dim aaa As Integer = Array.IndexOf(Skupiny, row("Skupina").ToString.Trim)
-                        If aaa < 0 Then
+                        Dim IndexSkupiny As Integer = Array.IndexOf(Skupiny, row("Skupina").ToString.Trim)
+                        If IndexSkupiny < 0 Then
                             ' ReDim Preserve grows the array by one slot and the new group goes
                             ' into that last slot. The sort then starts at index 1, so element 0
                             ' keeps its place at the top. For example {X, "B", "D"} plus "C"

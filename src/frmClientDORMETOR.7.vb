@@ -85,9 +85,8 @@ Partial Public Class frmClientDORMETOR
 
     Private Sub DeleteToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteToolStripMenuItem.Click
 
-        Dim DV2 As System.Data.DataRowView = TemplateListBox1.SelectedItem
         Dim dr() As System.Data.DataRow
-        Dim i As Integer, j As Integer, vr As Integer = 0
+        Dim i As Integer, j As Integer
         Dim ii As System.Windows.Forms.ListBox.SelectedObjectCollection = TemplateListBox1.SelectedItems
         Dim Vr2 As System.Data.DataRowView
 
@@ -252,7 +251,7 @@ Partial Public Class frmClientDORMETOR
     Private Sub ToolStripMenuItem_SmazatVlastniSeznam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_SmazatVlastniSeznam.Click
         Dim i As Integer
         Dim dr() As System.Data.DataRow
-        Dim dcv As Integer = 0
+        Dim PocetSmazanych As Integer = 0
         dr = dt_Contacts.Select()
         If dr.Count <> 0 Then
             ' Select returns an array of the rows, so deleting inside the loop does not shift it.
@@ -263,14 +262,14 @@ Partial Public Class frmClientDORMETOR
                     If Pravo_VlastniSeznam = True Then
                         If Val(dr(i).Item("Typ")) = 1 Then
                             dr(i).Delete()
-                            dcv += 1
+                            PocetSmazanych += 1
                         End If
                     End If
                 End If
             Next
             dt_Contacts.AcceptChanges()
         End If
-        MsgBox(My.Resources.Resource1.Seznam_DeleteMsg1 + " " & dcv & " " + My.Resources.Resource1.Seznam_DeleteAllMsg2.ToString, MsgBoxStyle.Information, My.Resources.Resource1.Seznam_DeleteAllMsgTitle)
+        MsgBox(My.Resources.Resource1.Seznam_DeleteMsg1 + " " & PocetSmazanych & " " + My.Resources.Resource1.Seznam_DeleteAllMsg2, MsgBoxStyle.Information, My.Resources.Resource1.Seznam_DeleteAllMsgTitle)
 
     End Sub
 
@@ -317,16 +316,16 @@ Partial Public Class frmClientDORMETOR
         ' The gap is last send minus last receive. TESS is stamped as sent at the end of every
         ' tick, so the gap grows only while TESTNET_LastTimeReceive is not moved forward between
         ' ticks.
-        Dim Jd As TimeSpan = TESTNET_LastTimeSend.Subtract(TESTNET_LastTimeReceive)
-        If Jd.TotalSeconds > 20 Then
+        Dim Prodleva As TimeSpan = TESTNET_LastTimeSend.Subtract(TESTNET_LastTimeReceive)
+        If Prodleva.TotalSeconds > 20 Then
             ' Reconnect runs only on a tick where the gap, taken modulo 60 s, falls inside the
             ' first timer interval. Once replies stop, this makes it fire about once a minute
             ' instead of on every tick. With Interval 5000 the window is 0 to 5: a gap of 62 s
             ' gives 2 and reconnects, while a gap of 30 s gives 30 and waits. With intervals under
             ' 21 s, gaps of 21 to 59 s always fall outside the window, so the first attempt comes
             ' near 60 s.
-            If ((CLng(Jd.TotalSeconds) Mod 60) >= 0) And ((CLng(Jd.TotalSeconds) Mod 60) < TimerNETTest.Interval / 1000) Then
-                ErrorFile(My.Resources.Resource1.NET_ErrMsg1 + " " + Jd.TotalSeconds.ToString + My.Resources.Resource1.NET_ErrMsg2)
+            If ((CLng(Prodleva.TotalSeconds) Mod 60) >= 0) And ((CLng(Prodleva.TotalSeconds) Mod 60) < TimerNETTest.Interval / 1000) Then
+                ErrorFile(My.Resources.Resource1.NET_ErrMsg1 + " " + Prodleva.TotalSeconds.ToString + My.Resources.Resource1.NET_ErrMsg2)
                 ' Both stamps are reset before Logout so the gap reads zero and later ticks count
                 ' from zero again, whether or not the reconnect succeeds.
                 TESTNET_LastTimeReceive = Now
@@ -400,7 +399,7 @@ Partial Public Class frmClientDORMETOR
                 If Len(SASkupiny) <> 0 And CALLModul = True Then
                     ' SASkupiny is split on semicolons, and each part, including an empty one from
                     ' ";;", is sent as its own SAJ1.
-                    SALI = SASkupiny.Split(Chr(59))
+                    SALI = SASkupiny.Split(";"c)
                     For Each Sl As String In SALI
                         RozhraniServer.Send("SAJ1" + Sl)
                     Next
@@ -420,7 +419,7 @@ Partial Public Class frmClientDORMETOR
     ''' example, 12 with "123" sends "POR11", tab, "10", tab, "4", tab, "123".
     ''' </summary>
     Friend Sub PresmerovaniSet(ByVal TBoxNumber As Integer, ByVal Hodnota As String)
-        Dim TT As Boolean = If(Len(Hodnota) <> 0, True, False)
+        Dim Zapnout As Boolean = If(Len(Hodnota) <> 0, True, False)
         Dim k As Integer, j As Integer 'j - prijem ,k - forward
         Select Case TBoxNumber
             Case 1 To 8 : k = 11
@@ -441,7 +440,7 @@ Partial Public Class frmClientDORMETOR
             Case 13 : j = 13
             Case 14 : j = 1
         End Select
-        RozhraniServer.Send("POR1" + If(TT = True, "1", "0").ToString + vbTab + k.ToString + vbTab + j.ToString + vbTab + Hodnota)
+        RozhraniServer.Send("POR1" + If(Zapnout = True, "1", "0") + vbTab + k.ToString + vbTab + j.ToString + vbTab + Hodnota)
 
     End Sub
 
@@ -509,20 +508,20 @@ Partial Public Class frmClientDORMETOR
 
     Private Sub JazykToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JazykToolStripMenuItem.Click
 
-        Dim Prav1 As String = Thread.CurrentThread.CurrentCulture.Name
+        Dim KulturaPred As String = Thread.CurrentThread.CurrentCulture.Name
         frmLanguage.ShowDialog() 'Zviditelni formulář
-        Dim Prav2 As String = Thread.CurrentThread.CurrentCulture.Name
+        Dim KulturaPo As String = Thread.CurrentThread.CurrentCulture.Name
         RegSet("Language", Thread.CurrentThread.CurrentCulture.Name, "Konstanty")
         ' The culture is compared before and after the modal dialog. The name is saved every time,
         ' but ExitAll is set to 2 only when it changed.
-        If Prav1 <> Prav2 Then frmStart.ExitAll = 2
+        If KulturaPred <> KulturaPo Then frmStart.ExitAll = 2
 
     End Sub
 
 #End Region
 #Region "DataGridView_CallNA"
 
-    Private Sub DataGridView_CallNA_CellContentDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_CallNA.CellDoubleClick
+    Private Sub DataGridView_CallNA_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView_CallNA.CellDoubleClick
         ' Columns 8 and 9 hold numbers to dial, read from CurrentCell, which the double click has
         ' made the clicked cell. The cell's double click is handled: Mono raises none for its content.
         If e.ColumnIndex = 8 Then 'Vytocit Telefon 1 
@@ -536,7 +535,7 @@ Partial Public Class frmClientDORMETOR
         ' The sort column is stored by header text, so it matches later only while the header
         ' texts stay the same. SortOrder is stored as its number: 0 none, 1 ascending, 2
         ' descending.
-        RegSet("Call_NA_SortColumn", DataGridView_CallNA.SortedColumn.HeaderText.ToString, "Zobrazeni")
+        RegSet("Call_NA_SortColumn", DataGridView_CallNA.SortedColumn.HeaderText, "Zobrazeni")
         RegSet("Call_NA_SortColumnD", CInt(DataGridView_CallNA.SortOrder), "Zobrazeni")
     End Sub
 

@@ -104,7 +104,7 @@ Partial Public Class frmClientDORMETOR
     End Sub
 
 
-    Private Sub UkončitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Ukoncit.Click
+    Private Sub ToolStripMenuItem_Ukoncit_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem_Ukoncit.Click
         Me.Close()
 
     End Sub
@@ -422,10 +422,10 @@ Partial Public Class frmClientDORMETOR
         ' State 1 answers and state 3 dials. In every other state the green button, Enter in
         ' TextBoxDial, and the balloon tip do nothing.
         Select Case AktStavPobocky
-            Case 1
+            Case S01_ringState
                 Pob_Answer()
 
-            Case 3
+            Case S03_idleState
                 Pob_Dial(Zjisti_Cislo)
 
         End Select
@@ -575,7 +575,7 @@ Partial Public Class frmClientDORMETOR
         ' An empty number is left as it is. Otherwise the last character is dropped, e.g. "123"
         ' becomes "12".
         If Len(UserDisplay.VytocitCislo) Then
-            UserDisplay.VytocitCislo = UserDisplay.VytocitCislo.Substring(0, CInt(Len(UserDisplay.VytocitCislo) - 1))
+            UserDisplay.VytocitCislo = UserDisplay.VytocitCislo.Substring(0, Len(UserDisplay.VytocitCislo) - 1)
         End If
     End Sub
 
@@ -599,7 +599,7 @@ Partial Public Class frmClientDORMETOR
 
 
     Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As EventArgs) Handles NotifyIcon1.BalloonTipClicked
-        If AktStavPobocky = 1 Then
+        If AktStavPobocky = S01_ringState Then
             Pob_Answer()
         End If
     End Sub
