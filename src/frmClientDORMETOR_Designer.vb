@@ -1,4 +1,0 @@
-Partial Class frmClientDORMETOR
-    Inherits System.Windows.Forms.Form
-
-End Class
