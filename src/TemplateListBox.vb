@@ -1637,15 +1637,7 @@ Public Class TemplateListBox
     ''' Returns the shared template instance whatever row is passed.
     ''' </summary>
     Friend Function Find(ByVal Row As DataRowView) As TemplateItem
-        Dim i As Integer
-
         Me.SuspendLayout()
-
-        For i = 0 To Me.Items.Count - 1 Step 1
-            If Me.Items.IndexOf(Row) = 1 Then
-            End If
-        Next
-
         Me.ResumeLayout()
         Return mTemplItem
     End Function

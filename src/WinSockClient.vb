@@ -179,8 +179,6 @@ Public Class WinSockClient
     Friend Function SendData(ByVal Data As String) As Integer
         ' zde posílá data které jsou na vstupu
         ' a masí se odeslat na gateku IPeček
-        If Left(Data, 4) <> "TESS" Then
-        End If
         Dim WriteBuffer As Byte()
         Dim WriteBufferSize As Integer = 0
         WriteBuffer = System.Text.Encoding.Default.GetBytes(Data.ToCharArray())

@@ -18,8 +18,6 @@ Partial Public Class frmClientDORMETOR
             Index = InStr(UdelejPrikaz, vbTab & vbCr) + 1
             PrikazTEL = UdelejPrikaz.Substring(0, Index - 1)
             UdelejPrikaz = UdelejPrikaz.Substring(Index)
-            If Not PrikazTEL.Substring(0, 4) = "TESC" Then
-            End If
             p_Typ = PrikazTEL.Substring(0, 4)
             PrikazTEL = PrikazTEL.Substring(4)
             Dim counter As Integer
@@ -75,8 +73,6 @@ Partial Public Class frmClientDORMETOR
                                 If TabControl1.TabPages.Item("TabPage4") IsNot Nothing Then
                                     TabControl1.TabPages.Remove(TabControl1.TabPages.Item("TabPage4"))
                                 End If
-                            End If
-                            If Module1.Opravneni(3) Then
                             End If
                             If Len(Parametry(16)) <> 0 Then
                                 Statni = Parametry(16) 'statni(zakaz tlaceni) - nastaveni zobrazovanych Prefixu na lince
